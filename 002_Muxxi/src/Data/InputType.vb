@@ -1,0 +1,16 @@
+Imports Muxxi.ILanguage
+
+Namespace Data
+''' <summary>
+''' NOCHOOSE is value 0, the default of any unassigned InputType.
+''' </summary>
+Public Enum InputType
+    NOCHOOSE
+    PES
+    ES
+    MPG
+    PX_PES
+    PX_ES
+    PX_MPG
+End Enum
+End namespace
