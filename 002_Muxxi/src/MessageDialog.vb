@@ -128,27 +128,27 @@ Partial Public Class MessageDialog
             Me.ClientSize = New Drawing.Size(Width, Height)
 
             Select Case MessageButtons
-                Case MessageButtonEnum.OneOrMany
+                Case MessageButtonEnum.OneMany
                     Me.AddButton(MessageResultEnum.One)
                     Me.AddButton(MessageResultEnum.Many)
 
-                Case MessageButtonEnum.AllOrOneOrMany
+                Case MessageButtonEnum.AddOneMany
                     Me.AddButton(MessageResultEnum.Add)
                     Me.AddButton(MessageResultEnum.One)
                     Me.AddButton(MessageResultEnum.Many)
 
-                Case MessageButtonEnum.AddOrOne
+                Case MessageButtonEnum.AddOne
                     Me.AddButton(MessageResultEnum.Add)
                     Me.AddButton(MessageResultEnum.One)
 
                 Case MessageButtonEnum.OK
                     Me.AddButton(MessageResultEnum.OK)
 
-                Case MessageButtonEnum.OK_Cancel
+                Case MessageButtonEnum.OkCancel
                     Me.AddButton(MessageResultEnum.OK)
                     Me.AddButton(MessageResultEnum.Cancel)
 
-                Case MessageButtonEnum.VideoOrAll
+                Case MessageButtonEnum.AllVideo
                     Me.AddButton(MessageResultEnum.All)
                     Me.AddButton(MessageResultEnum.Video)
 

@@ -45,11 +45,11 @@ Public Class MovieView
 
 	Private Sub btnOpenChapterlist_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOpenChapterlist.Click
 		Dim dlgChapterlist As New ChapterDialog
-		dlgChapterlist.c = Movie.ChapterDialog
+		dlgChapterlist.ChapterList = Movie.ChapterDialog
 		' Dialog changes apply only on OK. A manual chapter length can be edited only while no
 		' chapter list is set.
 		If dlgChapterlist.ShowDialog = DialogResult.OK Then
-			Movie.ChapterDialog = dlgChapterlist.c
+			Movie.ChapterDialog = dlgChapterlist.ChapterList
 			If Movie.ChapterDialog = String.Empty Then
 				txtChapterLength.Enabled = True
 			Else

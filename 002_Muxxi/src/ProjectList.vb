@@ -457,7 +457,7 @@ Public Class ProjectList
         For Each Project As Data.Project In Me.Projects
             ' The first project whose bounds contain the click becomes selected; the already
             ' selected project has zero bounds.
-            If Project.PointInRect(e) Then
+            If Project.IsMouseDown(e) Then
                 ' Raise the selection Event
                 Me.SelectedProject = Project
                 Return

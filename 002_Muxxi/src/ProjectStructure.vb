@@ -680,27 +680,27 @@ Public Class ProjectStructure
     ' empty FullPath cannot be selected. A miss keeps the current selection, and clicks on the
     ' header or list select nothing.
     For Each Menu As Menu In Me.SelectedProject.Menus
-      If Menu.ClickTest(e) Then
+      If Menu.IsMouseDown(e) Then
         Me.SelectedItem = Menu
         Exit Sub
       End If
     Next Menu
 
     For Each Movie As Movie In Me.SelectedProject.Movies
-      If Movie.ClickTest(e) Then
+      If Movie.IsMouseDown(e) Then
         Me.SelectedItem = Movie
         Exit Sub
       End If
       If Movie.Extended Then
         If Not Movie.Video.FullPath = String.Empty Then
-          If Movie.Video.ClickTest(e) Then
+          If Movie.Video.IsMouseDown(e) Then
             Me.SelectedItem = Movie.Video
             Exit Sub
           End If
         End If
 
         For Each Audio As Audio In Movie.Audios
-          If Audio.ClickTest(e) Then
+          If Audio.IsMouseDown(e) Then
             Me.SelectedItem = Audio
             Exit Sub
           End If

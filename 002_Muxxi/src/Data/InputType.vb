@@ -12,5 +12,10 @@ Public Enum InputType
     PX_PES
     PX_ES
     PX_MPG
+    VDR
+    MP4
+    avi
+    AC3Jack
+    MP2
 End Enum
 End namespace

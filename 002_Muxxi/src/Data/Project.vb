@@ -181,13 +181,13 @@ Namespace Data
             ' Project writes the logs to the first movie's input folder, Audio to the output
             ' folder, TEMP to the temp folder.
             Select Case Settings.LOG.Folder
-                Case Settings.LOG.SaveIn.Project
+                Case Settings.LOG.SaveIn.Input
                     Muxxi.OUTPUT.ProjectProcessing.LOGFile = String.Format("{0}\{1}_Process.txt", Input, sFilename)
                     Muxxi.OUTPUT.LOG.LOGFile = String.Format("{0}\{1}_Muxxi.txt", Input, sFilename)
-                Case Settings.LOG.SaveIn.Audio
+                Case Settings.LOG.SaveIn.Output
                     Muxxi.OUTPUT.ProjectProcessing.LOGFile = String.Format("{0}\{1}_Process.txt", OutputPath, sFilename)
                     Muxxi.OUTPUT.LOG.LOGFile = String.Format("{0}\{1}_Muxxi.txt", OutputPath, sFilename)
-                Case Settings.LOG.SaveIn.TEMP
+                Case Settings.LOG.SaveIn.Temp
                     Muxxi.OUTPUT.ProjectProcessing.LOGFile = String.Format("{0}\{1}_Process.txt", Temp, sFilename)
                     Muxxi.OUTPUT.LOG.LOGFile = String.Format("{0}\{1}_Muxxi.txt", Temp, sFilename)
             End Select

@@ -24,7 +24,7 @@ Namespace OUTPUT
                 .InitialDirectory = My.Application.Info.DirectoryPath & "\Layouts"
                 .AddExtension = True
                 .Filter = "Muxxi DVD Layout Datei (*.mlt)|*.mlt"
-                .FileName = GetLegalFilename(Filename)
+                .FileName = Functions.GetLegalFilename(Filename)
             End With
 
             Dim Result As DialogResult

@@ -122,7 +122,7 @@ Namespace Settings
                 _shift_onlyvideo = Value
                 ' Every assignment writes to the INI, even when the value is unchanged. The getter
                 ' only returns the field, which stays False until the property is set.
-                Helper.INI.Write("Tipps", "SHIFT for OnlyVideo", Value)
+                INI.Write("Tipps", "SHIFT for OnlyVideo", Value)
             End Set
         End Property
 

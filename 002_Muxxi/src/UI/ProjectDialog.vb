@@ -229,9 +229,9 @@ Public Class ProjectDialog
     ''' </summary>
     Private Sub btnOpenChapterlist_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOpenChapterlist.Click
         Dim ChapterDialog As New ChapterDialog
-        ChapterDialog.ChapterOutput = SelectedStream.ChapterDialog
+        ChapterDialog.ChapterList = SelectedStream.ChapterDialog
         If ChapterDialog.ShowDialog() = DialogResult.OK Then
-            SelectedStream.ChapterDialog = ChapterDialog.ChapterOutput
+            SelectedStream.ChapterDialog = ChapterDialog.ChapterList
             If SelectedStream.ChapterDialog = String.Empty Then
                 txtChapterLength.Enabled = True
             Else

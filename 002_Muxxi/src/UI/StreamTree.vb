@@ -175,7 +175,7 @@ Namespace UI
             Select Case SelectedMovie.InputType
                 Case InputType.PES : ODialog.FilterIndex = 1
                 Case InputType.ES : ODialog.FilterIndex = 2
-                Case InputType.None : ODialog.FilterIndex = 3
+                Case InputType.NOCHOOSE : ODialog.FilterIndex = 3
             End Select
 
             With ODialog
