@@ -11,7 +11,7 @@ Public Class StartTests
                                         Assert.Equal(1, Dialog.ProjectList.Items.Count)
                                         Dialog.DialogResult = DialogResult.Cancel
                                     End Sub)
-        Muxxi.Main.Main(New String() {})
+        RunMain()
 
         Assert.StartsWith("Projekt " & Now.ToString("yyyy-MM-dd"), Project.Text)
         Assert.Equal("Neuer Film", Project.Movies(0).Text)

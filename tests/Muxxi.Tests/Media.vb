@@ -1,0 +1,62 @@
+''' <summary>
+''' Small media files for the tests, made with Debian's mjpegtools or written byte by byte.
+''' </summary>
+Module Media
+    Sub Run(ByVal Line As String)
+        Dim Shell As Process = Process.Start(New ProcessStartInfo("sh", "-c """ & Line & """") With {.UseShellExecute = False, .RedirectStandardError = True})
+        Shell.StandardError.ReadToEnd()
+        Shell.WaitForExit()
+    End Sub
+
+    ''' <summary>
+    ''' Two seconds of MPEG-2 video, 720x576 at 25 fps; Aspect 2 is 4:3, 3 is 16:9.
+    ''' </summary>
+    Function Video(ByVal FileName As String, Optional ByVal Aspect As Integer = 2) As String
+        Run(String.Format("y4mcolorbars -n 50 -W 720 -H 576 -F 25:1 -S 420mpeg2 | mpeg2enc -f 8 -a {0} -o '{1}'", Aspect, FileName))
+        Return FileName
+    End Function
+
+    ''' <summary>
+    ''' Two seconds of silence as 48 kHz stereo PCM.
+    ''' </summary>
+    Function Wav(ByVal FileName As String) As String
+        Dim Data(48000 * 4 * 2 - 1) As Byte
+        Using Writer As New BinaryWriter(File.Create(FileName))
+            Writer.Write(Text.Encoding.ASCII.GetBytes("RIFF"))
+            Writer.Write(36 + Data.Length)
+            Writer.Write(Text.Encoding.ASCII.GetBytes("WAVEfmt "))
+            Writer.Write(16) : Writer.Write(1S) : Writer.Write(2S) : Writer.Write(48000) : Writer.Write(48000 * 4) : Writer.Write(4S) : Writer.Write(16S)
+            Writer.Write(Text.Encoding.ASCII.GetBytes("data"))
+            Writer.Write(Data.Length)
+            Writer.Write(Data)
+        End Using
+        Return FileName
+    End Function
+
+    Function Mp2(ByVal FileName As String) As String
+        Run(String.Format("mp2enc -r 48000 -o '{0}' < '{1}'", FileName, Wav(FileName & ".wav")))
+        File.Delete(FileName & ".wav")
+        Return FileName
+    End Function
+
+    ''' <summary>
+    ''' One AC3 frame header: 48 kHz, 192 kbps (768 bytes), bsid 8, stereo.
+    ''' </summary>
+    Function Ac3Frame() As Byte()
+        Dim Frame(767) As Byte
+        Frame(0) = &HB : Frame(1) = &H77 : Frame(4) = 20 : Frame(5) = 8 << 3 : Frame(6) = 2 << 5
+        Return Frame
+    End Function
+
+    ''' <summary>
+    ''' Two seconds of AC3 frames with empty audio blocks.
+    ''' </summary>
+    Function Ac3(ByVal FileName As String) As String
+        Using Stream As FileStream = File.Create(FileName)
+            For i As Integer = 1 To 63
+                Stream.Write(Ac3Frame(), 0, 768)
+            Next
+        End Using
+        Return FileName
+    End Function
+End Module
