@@ -59,4 +59,34 @@ Module Media
         End Using
         Return FileName
     End Function
+
+    ''' <summary>
+    ''' Wraps an elementary stream into MPEG-2 PES packets of the given stream id (E0 video, C0
+    ''' MPEG audio, BD AC3) with no optional header fields, as a recording's .vpes and .apes files.
+    ''' </summary>
+    Function Pes(ByVal FileName As String, ByVal Source As String, ByVal StreamId As Byte) As String
+        Dim Data() As Byte = File.ReadAllBytes(Source)
+        Using Stream As FileStream = File.Create(FileName)
+            For Pos As Integer = 0 To Data.Length - 1 Step 2000
+                Dim Length As Integer = Math.Min(2000, Data.Length - Pos)
+                Stream.Write(New Byte() {0, 0, 1, StreamId, CByte((Length + 3) >> 8), CByte((Length + 3) And 255), &H80, 0, 0}, 0, 9)
+                Stream.Write(Data, Pos, Length)
+            Next
+        End Using
+        Return FileName
+    End Function
+
+    ''' <summary>
+    ''' Frames of one header each, Size bytes apart, filled with zeros.
+    ''' </summary>
+    Function Frames(ByVal FileName As String, ByVal Header() As Byte, ByVal Size As Integer, Optional ByVal Count As Integer = 40) As String
+        Dim Frame(Size - 1) As Byte
+        Header.CopyTo(Frame, 0)
+        Using Stream As FileStream = File.Create(FileName)
+            For i As Integer = 1 To Count
+                Stream.Write(Frame, 0, Size)
+            Next
+        End Using
+        Return FileName
+    End Function
 End Module
