@@ -29,6 +29,7 @@ Module TestHelpers
     ''' Runs Main as the program's start does, on a thread of its own (Main names its thread).
     ''' </summary>
     Sub RunMain(ByVal ParamArray Args() As String)
+        BesideTheProgram()
         Dim Failure As Exception = Nothing
         Dim UI As New Threading.Thread(Sub()
                                            Try
@@ -41,6 +42,14 @@ Module TestHelpers
         UI.Start()
         UI.Join()
         If Failure IsNot Nothing Then Throw New Exception("Main failed", Failure)
+    End Sub
+
+    ''' <summary>
+    ''' In the test host the program's folder (Application.StartupPath) is the host's; Language.xml
+    ''' is put there as the build puts it beside Muxxi.exe.
+    ''' </summary>
+    Sub BesideTheProgram()
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Language.xml"), Path.Combine(Application.StartupPath, "Language.xml"), True)
     End Sub
 
     Function NewFolder() As String
@@ -58,6 +67,7 @@ Module Program
     ''' </summary>
     Sub Load()
         If m_loaded Then Return
+        BesideTheProgram()
         Muxxi.Data.LanguageList.Load()
         Muxxi.Settings.Functions.Read()
         m_loaded = True

@@ -737,11 +737,11 @@ Namespace Data
             DeadGraph.FillRectangle(Brushes.Black, 0, 0, 720, 576)
 
             'Save the images
-            BackgroundImage.Save(Temp & "\Background.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
-            titleImage.Save(Temp & "\Image.png", System.Drawing.Imaging.ImageFormat.Png)
-            HighlightImage.Save(Temp & "\Highlight.png", System.Drawing.Imaging.ImageFormat.Png)
-            SelectImage.Save(Temp & "\Select.png", System.Drawing.Imaging.ImageFormat.Png)
-            DeadImage.Save(Temp & "\JumpMenu.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+            SaveImage(BackgroundImage, Temp & "\Background.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+            SaveImage(titleImage, Temp & "\Image.png", System.Drawing.Imaging.ImageFormat.Png)
+            SaveImage(HighlightImage, Temp & "\Highlight.png", System.Drawing.Imaging.ImageFormat.Png)
+            SaveImage(SelectImage, Temp & "\Select.png", System.Drawing.Imaging.ImageFormat.Png)
+            SaveImage(DeadImage, Temp & "\JumpMenu.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
 
             BackgroundImage.Dispose()
             titleImage.Dispose()
@@ -769,7 +769,7 @@ Namespace Data
             Muxxi.OUTPUT.LOG.LogDialog.ProgressValue = 3
 
             Muxxi.OUTPUT.LOG.WriteLine("MPLEX für das Titelmenu", Images.Icon.Start)
-            sStartParams = String.Format("-f8 -o ""{0}\background.mpg"" ""{0}\Background.m2v""", Temp)
+            sStartParams = String.Format("-f8 -o ""{0}\Background.mpg"" ""{0}\Background.m2v""", Temp)
             Muxxi.OUTPUT.ProjectProcessing.Start(sStartParams, Muxxi.OUTPUT.ProjectProcessing.Type.mplex)
 
             Muxxi.OUTPUT.LOG.WriteLine("MPLEX für das JumpMenu", Images.Icon.Start)
@@ -791,9 +791,9 @@ Namespace Data
                 ' force="yes" shows the button overlay without the player enabling subtitles.
                 ' autoorder="rows" sets the button navigation order.
                 .WriteAttributeString("start", "00:00:00.00")
-                .WriteAttributeString("image", Temp & "\image.png")
-                .WriteAttributeString("highlight", Temp & "\highlight.png")
-                .WriteAttributeString("select", Temp & "\select.png")
+                .WriteAttributeString("image", Temp & "\Image.png")
+                .WriteAttributeString("highlight", Temp & "\Highlight.png")
+                .WriteAttributeString("select", Temp & "\Select.png")
                 .WriteAttributeString("force", "yes")
                 .WriteAttributeString("autoorder", "rows")
                 Dim count As Short = 1
@@ -1024,7 +1024,7 @@ Namespace Data
             Dim FullDVDVOBs As FileInfo()
 
             DirInfo = New System.IO.DirectoryInfo(Temp & "\VIDEO_TS")
-            FullDVDVOBs = DirInfo.GetFiles("*.vob")
+            FullDVDVOBs = DirInfo.GetFiles("*.VOB")
             ' Short holds at most 32767 MiB, about 32 GiB of VOB data.
             Dim SumSize As Short = 0
 
@@ -1106,6 +1106,16 @@ Namespace Data
         End Sub
 
 #End Region
+
+        ''' <summary>
+        ''' Writes through a FileStream, whose path the runtime maps like every other file call of the
+        ''' project (Image.Save hands its path to GDI+ as it is).
+        ''' </summary>
+        Private Shared Sub SaveImage(ByVal Image As Image, ByVal FileName As String, ByVal Format As System.Drawing.Imaging.ImageFormat)
+            Using Stream As New FileStream(FileName, FileMode.Create)
+                Image.Save(Stream, Format)
+            End Using
+        End Sub
 
         ''' <summary>
         ''' Shared by the mplex and VOB watchers. Progress is the file size in MiB.
