@@ -8,24 +8,6 @@ Imports System.Runtime.CompilerServices
 ''' </summary>
 Module TestHelpers
     ''' <summary>
-    ''' Runs Action on the first open form of type T once the message loop is idle, so a test can
-    ''' look at and close a dialog that the program opens with ShowDialog or Application.Run.
-    ''' </summary>
-    Sub WhenShown(Of T As Form)(ByVal Action As Action(Of T))
-        Dim Handler As EventHandler = Nothing
-        Handler = Sub(sender, e)
-                      For Each Form As Form In Application.OpenForms
-                          If TypeOf Form Is T AndAlso Form.Visible Then
-                              RemoveHandler Application.Idle, Handler
-                              Action(DirectCast(Form, T))
-                              Exit For
-                          End If
-                      Next
-                  End Sub
-        AddHandler Application.Idle, Handler
-    End Sub
-
-    ''' <summary>
     ''' Runs Main as the program's start does, on a thread of its own (Main names its thread).
     ''' </summary>
     Sub RunMain(ByVal ParamArray Args() As String)

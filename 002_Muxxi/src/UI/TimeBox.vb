@@ -18,10 +18,10 @@ Public Class TimeBox
             timeParts = value.Split(CChar(":"))
             secondsPieces = timeParts(2).Split(CType(".", Char))
 
-            Hours.Text = Format(timeParts(0), "00")
-            Minutes.Text = Format(timeParts(1), "00")
-            Seconds.Text = Format(secondsPieces(0), "00")
-            SecondsParts.Text = Format(secondsPieces(1), "00")
+            Hours.Text = Format(Val(timeParts(0)), "00")
+            Minutes.Text = Format(Val(timeParts(1)), "00")
+            Seconds.Text = Format(Val(secondsPieces(0)), "00")
+            SecondsParts.Text = Format(Val(secondsPieces(1)), "00")
         End Set
     End Property
 
