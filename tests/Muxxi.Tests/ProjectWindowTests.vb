@@ -165,4 +165,184 @@ Public Class ProjectWindowTests
                         End Sub)
         Assert.Equal({"00:05:00.00", "00:10:00.00"}, File.ReadAllLines(Folder & "/Gespeichert.txt"))
     End Sub
+    <Fact>
+    Sub ProjectFilesAreSavedAndOpened()
+        Dim Folder As String = NewFolder()
+        Dim Video As String = Media.Video(Folder & "/Film_0.mpv")
+        Dim Audio As String = Media.Mp2(Folder & "/Film_0.mp2")
+        InProjectWindow(Sub(Dialog)
+                            Dialog.StreamTree.AddVideo(Video, New MultiMediaFile.ScanFile(Video).VideoInfo, False)
+                            Dialog.StreamTree.AddAudio(Audio, New MultiMediaFile.ScanFile(Audio).AudioInfo)
+                            Dialog.ProjectList.SelectedItem.Project.Movies(0).Audios(0).Language = LanguageList.GetLanguageByCode("EN")
+                            Dialog.btnNewProject.PerformClick()
+                            Dialog.StreamTree.AddVideo(Video, New MultiMediaFile.ScanFile(Video).VideoInfo, False)
+                            AnswerFileDialog(Folder & "/Alle.mpf")
+                            Dialog.mniSaveAll.PerformClick()
+                            AnswerFileDialog(Folder & "/Eins.mpf")
+                            Dialog.mniSaveCurrent.PerformClick()
+                            Dialog.btnDelProject.PerformClick()
+                            Dialog.btnDelProject.PerformClick()
+
+                            AnswerFileDialog(Folder & "/Alle.mpf")
+                            Dialog.mniOpenProject.PerformClick()
+                            Assert.Equal(2, Dialog.ProjectList.Items.Count)
+                            Dim Movie As Movie = CType(Dialog.ProjectList.Items(0), Project).Movies(0)
+                            Assert.Equal(Video, Movie.Video.FullPath)
+                            Assert.Equal(Audio, Movie.Audios(0).FullPath)
+                            Assert.Equal("EN", Movie.Audios(0).Language.Code)
+                        End Sub)
+        Assert.Equal(1, Muxxi.OUTPUT.XMLBatchFile.Load(Folder & "/Eins.mpf").Count)
+    End Sub
+
+    <Fact>
+    Sub SettingsAreShownWrittenAndReadAtTheNextStart()
+        Dim Panels As New ArrayList
+        InProjectWindow(Sub(Dialog)
+                            WhenShown(Of SettingsDialog)(Sub(Settings)
+                                                             For Each Node As TreeNode In Settings.SettingsTree.Nodes
+                                                                 Settings.SettingsTree.SelectedNode = Node
+                                                                 Panels.Add(Settings.pnlSettings.Controls(0).GetType().Name)
+                                                             Next
+                                                             Dim DVD As Muxxi.Settings.Panel_DVD = Member(Settings, "DVD")
+                                                             Assert.Equal(Muxxi.Settings.DVD.FilmLength, DVD.FilmLength)
+                                                             DVD.FilmLength = 120
+                                                             DirectCast(Member(Settings, "Output"), Muxxi.Settings.Panel_Output).Type = ProjectType.MPG
+                                                             Settings.btnOK.PerformClick()
+                                                         End Sub)
+                            Dialog.mniStandardSettings.PerformClick()
+                        End Sub)
+        Assert.Equal({"Panel_Output", "Panel_Temp", "Panel_Udrec", "Panel_Automatical", "Panel_LOG", "Panel_DVD", "Panel_DVDMenu", "Panel_Files"}, Panels.ToArray(GetType(String)))
+        Assert.Contains("Film Length=120", File.ReadAllText(Path.Combine(Application.StartupPath, "Muxxi.ini")))
+        Try
+            InProjectWindow(Sub(Dialog)
+                                Assert.Equal("120", Dialog.txtFilmLength.Text)
+                                Assert.True(Dialog.optMPG.Checked)
+                            End Sub)
+        Finally
+            Muxxi.Settings.DVD.FilmLength = 210
+            Muxxi.Settings.Output.Type = ProjectType.DVD
+            Muxxi.Settings.Functions.Write()
+        End Try
+    End Sub
+
+    <Fact>
+    Sub AboutShowsTheProductVersionAndCopyright()
+        Dim Labels() As String = Nothing
+        InProjectWindow(Sub(Dialog)
+                            WhenShown(Of Muxxi.AboutDialog)(Sub(About)
+                                                                Labels = {About.labelProduct.Text, About.labelVersion.Text, About.labelCopyright.Text}
+                                                                About.OKButton.PerformClick()
+                                                            End Sub)
+                            Dialog.mniAbout.PerformClick()
+                        End Sub)
+        Dim Assembly As Reflection.Assembly = GetType(Muxxi.Main).Assembly
+        Assert.Equal("Muxxi", Labels(0))
+        Assert.Equal("Version " & Assembly.GetName().Version.ToString, Labels(1))
+        Assert.Equal(CType(Attribute.GetCustomAttribute(Assembly, GetType(Reflection.AssemblyCopyrightAttribute)), Reflection.AssemblyCopyrightAttribute).Copyright, Labels(2))
+        Assert.NotEmpty(Labels(2))
+    End Sub
+    <Fact>
+    Sub DvdMenuPanelPicksColoursFontsAlignmentAndKeepsLayouts()
+        Dim Folder As String = NewFolder()
+        Dim Image As New Bitmap(72, 57)
+        Image.Save(Folder & "/Hintergrund.bmp", Imaging.ImageFormat.Bmp)
+        Dim Preview As Bitmap = Nothing
+        InProjectWindow(Sub(Dialog)
+                            WhenShown(Of SettingsDialog)(Sub(Settings)
+                                                             Settings.SettingsTree.SelectedNode = Settings.SettingsTree.Nodes(6)
+                                                             Dim Menu As Muxxi.Settings.Panel_DVDMenu = Member(Settings, "DVDMenu")
+                                                             WhenDialogShown(Of ColorDialog)(Sub(Colour)
+                                                                                                 Member(Colour, "redTextBox").Text = "0"
+                                                                                                 Member(Colour, "greenTextBox").Text = "0"
+                                                                                                 Member(Colour, "blueTextBox").Text = "255"
+                                                                                                 Invoke(Colour, "UpdateFromRGBTextBoxes")
+                                                                                                 DirectCast(Member(Colour, "okButton"), Button).PerformClick()
+                                                                                             End Sub)
+                                                             Click(Member(Menu, "pbxBackgroundColor"))
+                                                             Assert.Equal(Color.FromArgb(0, 0, 255).ToArgb, Menu.BackgroundColor.ToArgb)
+                                                             WhenDialogShown(Of FontDialog)(Sub(Font)
+                                                                                                Dim Sizes As ListBox = Member(Font, "fontsizeListBox")
+                                                                                                For i As Integer = 0 To Sizes.Items.Count - 1
+                                                                                                    If Sizes.Items(i).ToString = "28" Then Sizes.SelectedIndex = i
+                                                                                                Next
+                                                                                                DirectCast(Member(Font, "okButton"), Button).PerformClick()
+                                                                                            End Sub)
+                                                             Menu.btnFont.PerformClick()
+                                                             Assert.Equal(28.0F, Menu.FontSize)
+                                                             WhenShown(Of DVDAlignDialog)(Sub(Align)
+                                                                                              Align.numUpDownMovieDistance.Value = 44
+                                                                                              Align.btnOK.PerformClick()
+                                                                                          End Sub)
+                                                             Menu.btnAlignment.PerformClick()
+                                                             Assert.Equal(44, Menu.MovieDistance)
+
+                                                             Menu.btnPreview.PerformClick()
+                                                             For Each Form As Form In Application.OpenForms
+                                                                 If TypeOf Form Is ShowDVDMenu Then Preview = DirectCast(Form, ShowDVDMenu).pbxDVDMenu.BackgroundImage : Form.Close() : Exit For
+                                                             Next
+
+                                                             AnswerFileDialog(Folder & "/Blau.mlt")
+                                                             Settings.btnSaveLayout.PerformClick()
+                                                             Menu.MovieDistance = 10
+                                                             AnswerFileDialog(Folder & "/Hintergrund.bmp")
+                                                             Menu.btnBackground.PerformClick()
+                                                             Assert.Equal(Folder & "/Hintergrund.bmp", Menu.Background)
+                                                             AnswerFileDialog(Folder & "/Blau.mlt")
+                                                             Settings.btnLoadLayout.PerformClick()
+                                                             Assert.Equal(44, Menu.MovieDistance)
+                                                             Assert.Equal(String.Empty, Menu.Background)
+                                                             Settings.btnAbort.PerformClick()
+                                                         End Sub)
+                            Dialog.mniStandardSettings.PerformClick()
+                        End Sub)
+        Assert.Equal(Color.FromArgb(0, 0, 255).ToArgb, Preview.GetPixel(2, 570).ToArgb)
+        Assert.Contains("MovieDistance=44", File.ReadAllText(Folder & "/Blau.mlt"))
+    End Sub
+    <Fact>
+    Sub StartWithoutAFilmIsRefused()
+        Dim Folder As String = NewFolder()
+        Dim Audio As String = Media.Mp2(Folder & "/Ton.mp2")
+        Dim Message As String = Nothing
+        Muxxi.Settings.Tipps.SHIFT_OnlyVideo = True
+        InProjectWindow(Sub(Dialog)
+                            ' A drop without a video gives the stream its audio only.
+                            Dim Args As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {Audio}), 0, 0, 0, DragDropEffects.All, DragDropEffects.Copy)
+                            Invoke(Dialog.StreamTree, "OnDragDrop", Args)
+                            Assert.Equal(1, Dialog.ProjectList.SelectedItem.Project.Movies(0).Audios.Count)
+                            WhenShown(Of Form)(Sub(Box)
+                                                   Message = Member(Box, "msgbox_text")
+                                                   Box.Close()
+                                               End Sub, Function(Box) Box.GetType().Name = "MessageBoxForm")
+                            Dialog.start.PerformClick()
+                            Assert.Equal(DialogResult.None, Dialog.DialogResult)
+                        End Sub)
+        Assert.Contains("kein Film", Message)
+        Assert.False(File.Exists(Muxxi.Settings.Programm.XMLBatchFile.Replace("\", "/")))
+    End Sub
+
+    <Fact>
+    Sub StartHandsTheProjectsToTheLogWindowAndTheWindowOpensAgain()
+        Dim Folder As String = NewFolder()
+        Dim Video As String = Media.Video(Folder & "/Film_0.mpv")
+        Dim Again As Boolean = False
+        Muxxi.Settings.INI.Write("LOG", "Save and Close Log", "True")
+        Try
+            WhenShown(Of ProjectDialog)(Sub(Dialog)
+                                            Dialog.StreamTree.AddVideo(Video, New MultiMediaFile.ScanFile(Video).VideoInfo, False)
+                                            Dialog.optMPG.Checked = True
+                                            Dim First As ProjectDialog = Dialog
+                                            WhenShown(Of ProjectDialog)(Sub(Next_Dialog)
+                                                                            Again = True
+                                                                            Next_Dialog.DialogResult = DialogResult.Cancel
+                                                                        End Sub, Function(Next_Dialog) Next_Dialog IsNot First)
+                                            Dialog.start.PerformClick()
+                                        End Sub)
+            RunMain()
+        Finally
+            Muxxi.Settings.INI.Write("LOG", "Save and Close Log", "False")
+            Muxxi.Settings.LOG.SaveAndCloseLOG = False
+        End Try
+        Assert.True(File.Exists(Folder & "/DVD/Film_0.mpg"))
+        Assert.True(Again)
+    End Sub
 End Class
