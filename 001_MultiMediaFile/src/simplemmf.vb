@@ -187,7 +187,8 @@ Friend Class AudioBuffer
     End Function
 
     ''' <summary>
-    ''' Compares a header read by one of the parse functions with the last one.
+    ''' Compares the header that a parse function has just read with Last, the one before, which it
+    ''' restores with its Size. The arguments are taken before the parse function runs.
     ''' </summary>
     Private Function NextHeader(ByVal Last As AudioInfo, ByVal Size As Integer, ByVal Found As Integer) As Integer
         Dim Ret As Integer = -1
@@ -222,9 +223,7 @@ Friend Class AudioBuffer
     End Function
 
     Friend Function AC3_parseNextHeader(ByVal Frame() As Byte, ByVal Pos As Integer) As Integer
-        Dim Last As AudioInfo = m_info
-        Dim Size As Integer = m_size
-        Return NextHeader(Last, Size, AC3_parseHeader(Frame, Pos))
+        Return NextHeader(m_info, m_size, AC3_parseHeader(Frame, Pos))
     End Function
 
     Friend Function MPA_parseHeader(ByVal Frame() As Byte, ByVal Pos As Integer) As Integer
@@ -256,9 +255,7 @@ Friend Class AudioBuffer
     End Function
 
     Friend Function MPA_parseNextHeader(ByVal Frame() As Byte, ByVal Pos As Integer) As Integer
-        Dim Last As AudioInfo = m_info
-        Dim Size As Integer = m_size
-        Return NextHeader(Last, Size, MPA_parseHeader(Frame, Pos))
+        Return NextHeader(m_info, m_size, MPA_parseHeader(Frame, Pos))
     End Function
 
     Friend Function DTS_parseHeader(ByVal Frame() As Byte, ByVal Pos As Integer) As Integer
@@ -276,14 +273,12 @@ Friend Class AudioBuffer
         m_info.FormatText = "DTS"
         m_info.SampleRate = SampleRate
         m_info.Bitrate = m_dts_bitrate((Frame(Pos + 8) And &H3) << 3 Or Bitweise.RechtsOhne(Frame(Pos + 9) And &HE0, 5))
-        m_info.Channels = IIf(AMode < m_dts_channels.Length, m_dts_channels(Math.Min(AMode, m_dts_channels.Length - 1)), "Multichannel")
+        If AMode < m_dts_channels.Length Then m_info.Channels = m_dts_channels(AMode) Else m_info.Channels = "Multichannel"
         Return 0
     End Function
 
     Friend Function DTS_parseNextHeader(ByVal Frame() As Byte, ByVal Pos As Integer) As Integer
-        Dim Last As AudioInfo = m_info
-        Dim Size As Integer = m_size
-        Return NextHeader(Last, Size, DTS_parseHeader(Frame, Pos))
+        Return NextHeader(m_info, m_size, DTS_parseHeader(Frame, Pos))
     End Function
 
     ''' <summary>

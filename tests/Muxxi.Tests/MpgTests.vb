@@ -26,10 +26,19 @@ Public Class MpgTests
         Dim NoVideo As Project = NewProject(ProjectType.MPG, Folder & "/novideo", Media.Mp2(Folder & "/Audio.mp2"))
         Dim Good As Project = NewProject(ProjectType.MPG, Folder & "/good", Media.Video(Folder & "/Good_0.mpv"))
 
-        Dim Log As String = RunQueue(Bad, NoVideo, Good)
+        Good.Text = "Gut"
+        ' LOG setting "Input": the log files go to the first movie's folder.
+        Muxxi.Settings.LOG.Folder = Muxxi.Settings.LOG.SaveIn.Input
+        Dim Log As String
+        Try
+            Log = RunQueue(Bad, NoVideo, Good)
+        Finally
+            Muxxi.Settings.LOG.Folder = Muxxi.Settings.LOG.SaveIn.Output
+        End Try
 
         Assert.Contains("Die angegebenen Dateien können nicht verarbeitet werden!", Log)
         Assert.Contains("Es wurde keine gültige Video-Datei gefunden!", Log)
         Assert.True(File.Exists(Folder & "/good/Good_0.mpg"))
+        Assert.True(File.Exists(Folder & "/Gut_Muxxi.txt"))
     End Sub
 End Class

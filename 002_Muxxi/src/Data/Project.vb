@@ -178,8 +178,8 @@ Namespace Data
             ' Text becomes part of the log file names, so characters not allowed in file names
             ' must be removed.
             Dim sFilename As String = Functions.GetLegalFilename(Text)
-            ' Project writes the logs to the first movie's input folder, Audio to the output
-            ' folder, TEMP to the temp folder.
+            ' Input writes the logs to the first movie's input folder, Output to the output
+            ' folder, Temp to the temp folder.
             Select Case Settings.LOG.Folder
                 Case Settings.LOG.SaveIn.Input
                     Muxxi.OUTPUT.ProjectProcessing.LOGFile = String.Format("{0}\{1}_Process.txt", Input, sFilename)
