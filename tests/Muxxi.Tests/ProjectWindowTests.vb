@@ -52,6 +52,13 @@ Public Class ProjectWindowTests
                             Assert.Equal(ProjectType.MPG, Project.Type)
                             Assert.Equal(90, Project.Movies(0).FilmLength)
 
+                            WhenDialogShown(Of FolderBrowserDialog)(Sub(Folders)
+                                                                        Folders.SelectedPath = Path.GetTempPath()
+                                                                        DirectCast(Member(Folders, "okButton"), Button).PerformClick()
+                                                                    End Sub)
+                            Dialog.btnOutputFolder.PerformClick()
+                            Assert.Equal(Path.GetTempPath().TrimEnd("/"c), Project.OutputPath.TrimEnd("/"c))
+
                             Dialog.btnDelProject.PerformClick()
                             Assert.Equal(1, Dialog.ProjectList.Items.Count)
                         End Sub)
