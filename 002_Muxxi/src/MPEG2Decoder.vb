@@ -186,8 +186,16 @@ Class MPEG2Decoder
 
         Dim pPic As IntPtr = GetMPEG2Frame()
         ' The stride is Width*3 with no row padding, matching 24-bit RGB. Example: 720 wide
-        ' gives 2160 bytes per row.
-        m_picture = New Bitmap(m_frameinfo.Width, m_frameinfo.Height, m_frameinfo.Width * 3, System.Drawing.Imaging.PixelFormat.Format24bppRgb, pPic)
+        ' gives 2160 bytes per row. The rows are copied into a bitmap that GDI+ owns, as one built
+        ' on the decoder's memory is drawn black by Mono's GDI+.
+        m_picture = New Bitmap(m_frameinfo.Width, m_frameinfo.Height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
+        Dim Pixels As System.Drawing.Imaging.BitmapData = m_picture.LockBits(New Rectangle(Point.Empty, m_picture.Size), System.Drawing.Imaging.ImageLockMode.WriteOnly, m_picture.PixelFormat)
+        Dim Row(m_frameinfo.Width * 3 - 1) As Byte
+        For y As Integer = 0 To m_frameinfo.Height - 1
+            Runtime.InteropServices.Marshal.Copy(pPic + y * Row.Length, Row, 0, Row.Length)
+            Runtime.InteropServices.Marshal.Copy(Row, 0, Pixels.Scan0 + y * Pixels.Stride, Row.Length)
+        Next
+        m_picture.UnlockBits(Pixels)
         ' Rotate180FlipX amounts to a vertical flip only, the same as RotateNoneFlipY.
         m_picture.RotateFlip(RotateFlipType.Rotate180FlipX)
 

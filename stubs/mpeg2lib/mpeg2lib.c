@@ -2,7 +2,7 @@
  * under plain names: the dllmap in Muxxi.exe.config (App.config) maps mpeg2lib.dll to
  * libmpeg2lib.so and the decorated names of the Declare lines to these. The decoding is handed on to Debian's libmpeg2; each
  * frame comes back as 24-bit pixels in B, G, R order with the bottom row first, as a Windows DIB
- * holds them (MPEG2Decoder flips the Bitmap it builds on them). One file is open at a time. */
+ * holds them (MPEG2Decoder flips the Bitmap it copies them into). One file is open at a time. */
 #include <stdio.h>
 #include <stdint.h>
 #include <stdlib.h>
@@ -15,8 +15,9 @@ typedef struct { int32_t Width; int32_t Height; double FPS; int32_t AspectRatio;
 
 static FILE *file;
 static int64_t size, frame;
-static int aspect;
+static int aspect, seeking;
 static mpeg2dec_t *decoder;
+static mpeg2_sequence_t sequence; /* the last sequence header, kept over a seek */
 static uint8_t buffer[4096], *picture;
 
 static void close_file(void)
@@ -39,10 +40,15 @@ static int parse(mpeg2_state_t want)
             if (n == 0) return 0;
             mpeg2_buffer(decoder, buffer, buffer + n);
         } else if (state == STATE_SEQUENCE) {
+            sequence = *mpeg2_info(decoder)->sequence;
             mpeg2_convert(decoder, mpeg2convert_bgr24, NULL);
             if (want == STATE_SEQUENCE) return 1;
         } else if ((state == STATE_SLICE || state == STATE_END || state == STATE_INVALID_END)
                    && mpeg2_info(decoder)->display_fbuf && want == STATE_SLICE) {
+            /* After a seek, the pictures shown before its first I picture lack their references. */
+            if (seeking && (mpeg2_info(decoder)->display_picture->flags & PIC_MASK_CODING_TYPE) != PIC_FLAG_CODING_TYPE_I)
+                continue;
+            seeking = 0;
             frame++;
             return 1;
         }
@@ -81,11 +87,10 @@ void GetMPEG2FileInfo(VideoFileInfo *info)
 
 void GetMPEG2FrameInfo(VideoFrameInfo *info)
 {
-    const mpeg2_sequence_t *sequence = decoder ? mpeg2_info(decoder)->sequence : NULL;
-    if (!sequence) { memset(info, 0, sizeof *info); return; }
-    info->Width = sequence->width;
-    info->Height = sequence->height;
-    info->FPS = 27000000.0 / sequence->frame_period;
+    if (!decoder) { memset(info, 0, sizeof *info); return; }
+    info->Width = sequence.width;
+    info->Height = sequence.height;
+    info->FPS = 27000000.0 / sequence.frame_period;
     info->AspectRatio = aspect;
 }
 
@@ -97,7 +102,7 @@ uint8_t *GetMPEG2Frame(void)
 {
     if (!decoder) return NULL;
     const mpeg2_info_t *info = mpeg2_info(decoder);
-    int width = info->sequence->width, height = info->sequence->height, row = width * 3;
+    int width = sequence.width, height = sequence.height, row = width * 3;
     if (!picture) picture = calloc((size_t)row, height);
     if (parse(STATE_SLICE))
         for (int y = 0; y < height; y++)
@@ -110,11 +115,13 @@ void SkipMPEG2Frames(int frames)
     while (decoder && frames-- > 0 && parse(STATE_SLICE)) {}
 }
 
-/* Goes on decoding from the byte position; the decoder waits for the next picture it can show. */
+/* Goes on decoding from the byte position: the decoder drops the pictures it holds, starts again at
+ * the next sequence header there and hands out no frame before that sequence's first I picture. */
 void MPEG2Seek(int64_t position)
 {
     if (!decoder) return;
     fseeko(file, position, SEEK_SET);
-    mpeg2_reset(decoder, 0);
+    mpeg2_reset(decoder, 1);
+    seeking = 1;
     mpeg2_buffer(decoder, buffer, buffer);
 }

@@ -3,12 +3,15 @@ Imports Muxxi.UI
 
 Public Class DropTests
     ''' <summary>
-    ''' Drops the files on a control of the project window as Windows Forms does, with the keys
-    ''' held (4 SHIFT, 8 CTRL).
+    ''' Drags the files from another program over a control of the project window as Mono's
+    ''' Windows Forms does (KeyState 0), then drops them with the keys held (4 SHIFT, 8 CTRL).
     ''' </summary>
     Private Shared Sub Drop(ByVal Target As Control, ByVal KeyState As Integer, ByVal ParamArray Files() As String)
+        Dim Over As New DragEventArgs(New DataObject(DataFormats.FileDrop, Files), 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
+        Invoke(Target, "OnDragOver", Over)
+        Assert.NotEqual(DragDropEffects.None, Over.Effect)
         Dim Args As New DragEventArgs(New DataObject(DataFormats.FileDrop, Files), KeyState, 0, 0, DragDropEffects.All, DragDropEffects.Copy)
-        GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Target, New Object() {Args})
+        Invoke(Target, "OnDragDrop", Args)
     End Sub
 
     Private Shared Function OnProjectDialog(ByVal Action As Action(Of ProjectDialog)) As ArrayList

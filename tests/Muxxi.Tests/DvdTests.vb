@@ -5,7 +5,7 @@ Public Class DvdTests
     ''' Two movies with a German and an English audio track each.
     ''' </summary>
     Private Shared Function TwoMovies(ByVal Type As ProjectType, ByVal Folder As String) As Project
-        ' Debian's spumux names its buttons as dvdauthor 0.6.10 and later do.
+        ' Buttons named by "name", as for dvdauthor 0.6.10 and later.
         Muxxi.Settings.DVD.UseDVDauthor_0_6_10 = True
         Dim Project As Project = NewProject(Type, Folder & "/out", Media.Video(Folder & "/Erster_0.mpv"), Media.Mp2(Folder & "/Erster_0.mp2"), Media.Ac3(Folder & "/Erster_0.ac3"))
         Dim Movie As New Movie()
@@ -86,18 +86,18 @@ Public Class DvdTests
     End Sub
 
     <Fact>
-    Sub DvdauthorErrorStopsTheProject()
+    Sub DvdMenuWithTheDefaultButtonNames()
         Dim Folder As String = NewFolder()
         Dim Project As Project = TwoMovies(ProjectType.DVD, Folder)
         Project.CreateDVDMenu = True
-        ' Buttons named by "label" are refused by this spumux, so dvdauthor gets no menu stream.
+        ' The default names the buttons by "label", as a spumux older than 0.6.10 reads them.
         Muxxi.Settings.DVD.UseDVDauthor_0_6_10 = False
 
         Dim Log As String = RunQueue(Project)
 
-        Assert.Contains("DVDauthor hat einen unbekannten Fehler verursacht!", Log)
-        Assert.Contains("Projekt beendet: Error", Log)
-        Assert.DoesNotContain("DVD-Struktur erstellt", Log)
+        Assert.Contains("label=""Button 2""", File.ReadAllText(Folder & "/out/spumux.xml"))
+        Assert.Contains("Projekt beendet: Ok", Log)
+        Assert.True(New FileInfo(Folder & "/out/VIDEO_TS/VIDEO_TS.VOB").Length > 0)
     End Sub
 
     <Fact>

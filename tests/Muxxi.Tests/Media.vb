@@ -17,6 +17,28 @@ Module Media
     End Function
 
     ''' <summary>
+    ''' Two seconds of MPEG-2 video, 720x576 at 25 fps with B pictures, each frame a plain grey a
+    ''' little lighter than the one before.
+    ''' </summary>
+    Function Ramp(ByVal FileName As String) As String
+        Dim Frame(6 + 720 * 576 * 3 \ 2 - 1) As Byte
+        Text.Encoding.ASCII.GetBytes("FRAME" & vbLf).CopyTo(Frame, 0)
+        Using Stream As FileStream = File.Create(FileName & ".y4m")
+            Dim Header() As Byte = Text.Encoding.ASCII.GetBytes("YUV4MPEG2 W720 H576 F25:1 Ip A1:1 C420mpeg2" & vbLf)
+            Stream.Write(Header, 0, Header.Length)
+            For i As Integer = 0 To 49
+                For Pixel As Integer = 6 To Frame.Length - 1
+                    Frame(Pixel) = If(Pixel < 6 + 720 * 576, 16 + 4 * i, 128)
+                Next
+                Stream.Write(Frame, 0, Frame.Length)
+            Next
+        End Using
+        Run(String.Format("mpeg2enc -f 8 -a 2 -R 2 -o '{0}' < '{0}.y4m'", FileName))
+        File.Delete(FileName & ".y4m")
+        Return FileName
+    End Function
+
+    ''' <summary>
     ''' Two seconds of silence as 48 kHz stereo PCM.
     ''' </summary>
     Function Wav(ByVal FileName As String) As String

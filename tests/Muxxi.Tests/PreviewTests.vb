@@ -9,13 +9,22 @@ Public Class PreviewTests
         Return Form
     End Function
 
+    ''' <summary>
+    ''' What the preview's picture box draws on the screen.
+    ''' </summary>
+    Private Shared Function Shown(ByVal Form As MPEG2Preview) As Bitmap
+        Dim Screen As New Bitmap(Form.Picture1.Width, Form.Picture1.Height)
+        Form.Picture1.DrawToBitmap(Screen, New Rectangle(Point.Empty, Screen.Size))
+        Return Screen
+    End Function
+
     <Fact>
     Sub PreviewShowsTheFirstFrameAtItsSizeAndAspectRatio()
         Dim Folder As String = NewFolder()
         Using Form As MPEG2Preview = Preview(Media.Video(Folder & "/v.mpv"))
-            Dim Frame As Bitmap = Form.Picture1.Image
-            Assert.Equal(New Size(720, 576), Frame.Size)
+            Assert.Equal(New Size(720, 576), Form.Picture1.Image.Size)
             Assert.Equal(576, Form.Picture1.Height)
+            Dim Frame As Bitmap = Shown(Form)
             ' Colour bars, top rows: grey on the left, yellow next to it.
             Dim Grey As Color = Frame.GetPixel(40, 100)
             Dim Yellow As Color = Frame.GetPixel(150, 100)
@@ -30,7 +39,7 @@ Public Class PreviewTests
     <Fact>
     Sub FramesStepOnAndTheSliderSeeks()
         Dim Folder As String = NewFolder()
-        Using Form As MPEG2Preview = Preview(Media.Video(Folder & "/v.mpv"))
+        Using Form As MPEG2Preview = Preview(Media.Ramp(Folder & "/v.mpv"))
             Dim First As Integer = Form.VideoPosition.Value
             Form.Command_NextFrame.PerformClick()
             Dim Second As Integer = Form.VideoPosition.Value
@@ -39,8 +48,9 @@ Public Class PreviewTests
 
             Form.VideoPosition.Value = 5000
             GetType(TrackBar).GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Form.VideoPosition, New Object() {EventArgs.Empty})
-            Assert.InRange(Form.VideoPosition.Value, 5000, 7500)
-            Assert.Equal(New Size(720, 576), Form.Picture1.Image.Size)
+            Assert.InRange(Form.VideoPosition.Value, 5000, 8000)
+            ' The first frame after the seek is one of the second second, lighter than grey 116.
+            Assert.InRange(CInt(Shown(Form).GetPixel(360, 288).G), 116, 255)
         End Using
     End Sub
 

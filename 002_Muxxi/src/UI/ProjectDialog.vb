@@ -336,12 +336,13 @@ Public Class ProjectDialog
     Private Sub StreamTree_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles StreamTree.DragOver
         Dim Text As String
         ' KeyState bits used here: 1 = left button, 4 = SHIFT, 8 = CTRL. Any other combination,
-        ' such as ALT or the right button, refuses the drop. Movie drags are not accepted on the
-        ' tree.
+        ' such as ALT or the right button, refuses the drop. Mono's drag from another program
+        ' always gives 0, which counts as the left button alone. Movie drags are not accepted on
+        ' the tree.
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.Move
             Select Case e.KeyState
-                Case 1 'LeftMouseButton
+                Case 0, 1 'LeftMouseButton
                     e.Effect = DragDropEffects.Move
                     Text = "SHIFT für nur Video-Dateien"
                 Case 5 'LeftMouseButton + Shift
@@ -360,7 +361,7 @@ Public Class ProjectDialog
         Dim Text As String
         If e.Data.GetDataPresent(GetType(Movie)) OrElse e.Data.GetDataPresent(DataFormats.FileDrop) Then
             Select Case e.KeyState
-                Case 1 'LeftMouseButton
+                Case 0, 1 'LeftMouseButton
                     e.Effect = DragDropEffects.Move
                     Text = "STRG für ein Projekt mit mehreren Streams, SHIFT für nur Video-Dateien"
                 Case 5 'LeftMouseButton + Shift
