@@ -78,7 +78,7 @@ Public Class ScanFile
 
     Public Sub New(ByVal FileName As String, ByVal Pos As Long)
         Call Initialize()
-        m_filetype = GetFileType(FileName)
+        m_filetype = GetFileType(FileName, Pos)
     End Sub
 
     Private Sub Initialize()
@@ -106,7 +106,7 @@ Public Class ScanFile
         Dim len As Long = f.Length
         Dim br As BinaryReader
 
-        br = New BinaryReader(f.Open(FileMode.Open))
+        br = New BinaryReader(f.Open(FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
         br.BaseStream.Position = Pos
         br.Read(buf, 0, buffersize)
         br.Close()
@@ -259,7 +259,7 @@ Public Class ScanFile
                     k = IIf(nullpacket, 2048, 6 + (((check(i + 4) And 255) << 8) Or (check(i + 5) And 255)))
                     If m.Contains(key) = False Then m.Add(key, New ScanObject(j))
                     l = CType(m(key), ScanObject)
-                    l.write(check, i + 6 + IIf(True, 3 + (check(i + 8) And 255), 0), k - IIf(True, 3 - (check(i + 8) And 255), 0))
+                    l.write(check, i + 6 + IIf(True, 3 + (check(i + 8) And 255), 0), k - IIf(True, 9 + (check(i + 8) And 255), 0))
                 ElseIf ((&HE0 And j) = &HC0) Then
                     k = 6 + (((check(i + 4) And 255) << 8) Or (check(i + 5) And 255))
                     If m.Contains(key) = False Then m.Add(key, New ScanObject(j))
@@ -313,14 +313,14 @@ Public Class ScanFile
         Dim f As New Specialized.ListDictionary
         While a < 550000
             b = (check(a + 6) And 255) << 8 Or (check(a + 7) And 255)
-            If a + 8 + (Bitweise.RechtsOhne(check(a + 5) And 1, 4) * 4) + b > 700000 Then Exit While
+            If a + 8 + (Bitweise.RechtsOhne(check(a + 5) And &H10, 4) * 4) + b > 700000 Then Exit While
             c = check(a + 2) And 255
             d = c
             If f.Contains(d) = False Then f.Add(d, New ScanObject(c))
             e = CType(f(d), ScanObject)
             Select Case c
                 Case 1
-                    e.write(check, a + 8 + (Bitweise.RechtsOhne(check(a + 5) And 1, 4) * 4), b)
+                    e.write(check, a + 8 + (Bitweise.RechtsOhne(check(a + 5) And &H10, 4) * 4), b)
                 Case Else
                     e.write(check, a + 8, b)
             End Select
@@ -391,10 +391,10 @@ Public Class ScanFile
                             Case 5
                                 p += 4
                             Case 4
-                                q = ((check(p) And 255) << 4) Or Bitweise.RechtsOhne(check(p) And &HF0, 4)
-                                r = ((check(p) And 15) << 8) Or (check(p) And 255)
-                                s = ((check(p) And 255) << 4) Or Bitweise.RechtsOhne(check(p) And &HF0, 4)
-                                t = ((check(p) And 15) << 8) Or (check(p) And 255)
+                                q = ((check(p + 1) And 255) << 4) Or Bitweise.RechtsOhne(check(p + 2) And &HF0, 4)
+                                r = ((check(p + 2) And 15) << 8) Or (check(p + 3) And 255)
+                                s = ((check(p + 4) And 255) << 4) Or Bitweise.RechtsOhne(check(p + 5) And &HF0, 4)
+                                t = ((check(p + 5) And 15) << 8) Or (check(p + 6) And 255)
                                 pics = "up.left x" & q & ",y" & s & " @ size " & (r - q + 1) & "*" & (t - s + 1)
                                 Exit For
                             Case Else

@@ -84,13 +84,14 @@ Module Media
 
     ''' <summary>
     ''' Wraps an elementary stream into MPEG-2 PES packets of the given stream id (E0 video, C0
-    ''' MPEG audio, BD AC3) with no optional header fields, as a recording's .vpes and .apes files.
+    ''' MPEG audio, BD AC3) with no optional header fields, as a recording's .vpes and .apes files;
+    ''' Size bytes of the stream a packet.
     ''' </summary>
-    Function Pes(ByVal FileName As String, ByVal Source As String, ByVal StreamId As Byte) As String
+    Function Pes(ByVal FileName As String, ByVal Source As String, ByVal StreamId As Byte, Optional ByVal Size As Integer = 2000) As String
         Dim Data() As Byte = File.ReadAllBytes(Source)
         Using Stream As FileStream = File.Create(FileName)
-            For Pos As Integer = 0 To Data.Length - 1 Step 2000
-                Dim Length As Integer = Math.Min(2000, Data.Length - Pos)
+            For Pos As Integer = 0 To Data.Length - 1 Step Size
+                Dim Length As Integer = Math.Min(Size, Data.Length - Pos)
                 Stream.Write(New Byte() {0, 0, 1, StreamId, CByte((Length + 3) >> 8), CByte((Length + 3) And 255), &H80, 0, 0}, 0, 9)
                 Stream.Write(Data, Pos, Length)
             Next

@@ -33,6 +33,15 @@ Public Class ScanFileTests
 
         File.WriteAllBytes(Folder & "/x.bin", Text.Encoding.ASCII.GetBytes("no media in here"))
         Assert.Equal(FileType.Unknown, New ScanFile(Folder & "/x.bin").FileType)
+
+        ' Scanning from a position: video behind the audio.
+        Dim Both() As Byte = File.ReadAllBytes(Folder & "/a.mp2").Concat(File.ReadAllBytes(Folder & "/v.mpv")).ToArray
+        File.WriteAllBytes(Folder & "/both.bin", Both)
+        Assert.Equal(FileType.Video, New ScanFile(Folder & "/both.bin", New FileInfo(Folder & "/a.mp2").Length).FileType)
+        ' A file that is still being written, as a running recording, is scanned all the same.
+        Using Recording As New FileStream(Folder & "/v.mpv", FileMode.Open, FileAccess.Write, FileShare.ReadWrite)
+            Assert.Equal(FileType.Video, New ScanFile(Folder & "/v.mpv").FileType)
+        End Using
     End Sub
 
     <Fact>
@@ -42,6 +51,10 @@ Public Class ScanFileTests
         Assert.Equal(FileType.Video, Video.FileType)
         Assert.True(Video.IsPES)
         Assert.Equal(720, Video.VideoInfo.Width)
+        ' Packets of 8 bytes end inside the sequence header; its bit rate must not take in the next
+        ' packet's header.
+        Dim Split As New ScanFile(Media.Pes(Folder & "/s.vpes", Folder & "/v.mpv", &HE0, 8))
+        Assert.Equal("MPEG-2 720x576, 25fps, 4:3, 7,500kbps, 112vbv", Split.VideoInfo.ToString)
 
         Dim Mp2 As New ScanFile(Media.Pes(Folder & "/a.apes", Media.Mp2(Folder & "/a.mp2"), &HC0))
         Assert.Equal(FileType.Audio, Mp2.FileType)
