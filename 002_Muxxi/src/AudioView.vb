@@ -26,7 +26,7 @@ Partial Public Class AudioView
         End Get
         Set(ByVal value As Data.Audio)
             ' The control redraws only when the new value is not equal to the current one.
-            If Not Me.m_audio.Equals(value) Then
+            If Not Object.Equals(Me.m_audio, value) Then
                 Me.m_audio = value
                 Refresh()
             End If

@@ -64,7 +64,7 @@ Public Class Functions
         ' Drops the last three characters of the name. For example "Film_00.vpes" gives "Film" and
         ' the pattern "Film*_00.mpv". A name shorter than three characters makes Left throw.
         VFile = Left(VFile, VFile.Length - 3)
-        Dim Ext As String = System.IO.Path.GetExtension(Movie.Video.FullPath)
+        Dim Ext As String = System.IO.Path.GetExtension(Movie.Video.FullPath).ToLower
 
         ' Eingabeformat bestimmen
         If Ext = ".mpv" Then

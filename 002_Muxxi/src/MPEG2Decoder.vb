@@ -14,7 +14,7 @@ Class MPEG2Decoder
     Private Declare Sub MPEG2Seek Lib "mpeg2lib.dll" Alias "?MPEG2Seek@@YGX_J@Z" (ByVal position As Long)
 
     Private Declare Function WriteDataToFile Lib "mpeg2lib.dll" Alias "?WriteDataToFile@@YG_JPAD_J@Z" (ByVal filename As String, _
-                                                         ByVal size As Decimal) As Decimal
+                                                         ByVal size As Long) As Long
 
     Private Declare Sub SetMPEG2PixelFormat Lib "mpeg2lib.dll" Alias "?SetMPEG2PixelFormat@@YGXH@Z" (ByVal PixelFormat As PixelFormatType)
     Private Declare Sub SetRGBScaleFlag Lib "mpeg2lib.dll" Alias "?SetRGBScaleFlag@@YGXH@Z" (ByVal colorscale As Integer)

@@ -87,7 +87,7 @@ Public Class Main
                         ' option.
                         If args.Length - 1 <> i Then
                             Dim split As String = args(i + 1)
-                            If split >= CStr(0) AndAlso split <= CStr(5) Then
+                            If IsNumeric(split) AndAlso Val(split) >= 0 AndAlso Val(split) <= 5 Then
                                 i += 1
                                 Arg = args(i)
                                 Movie.VSplit = CShort(Arg)
@@ -98,7 +98,7 @@ Public Class Main
                     Case "-asplit"
                         If args.Length - 1 <> i Then
                             Dim split As String = args(i + 1)
-                            If split >= CStr(0) AndAlso split <= CStr(5) Then
+                            If IsNumeric(split) AndAlso Val(split) >= 0 AndAlso Val(split) <= 5 Then
                                 i += 1
                                 Arg = args(i)
                                 Movie.ASplit = CShort(Arg)

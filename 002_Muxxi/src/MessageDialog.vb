@@ -83,6 +83,7 @@ Partial Public Class MessageDialog
             Dim Height, Width As Short
 
             Size = Events.Graphics.MeasureString(Message, lblText.Font)
+            Events.Graphics.Dispose()
             lblText.Size = New Drawing.Size(Size.Width + 1, Size.Height + 1)
 
             ' The width adds a 16 px margin on each side, and the height leaves room for the

@@ -56,6 +56,7 @@ Public Class MovieView
 				txtChapterLength.Enabled = False
 			End If
 		End If
+		dlgChapterlist.Dispose()
 	End Sub
 
 End Class

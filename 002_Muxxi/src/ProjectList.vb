@@ -357,6 +357,7 @@ Public Class ProjectList
     Private Sub DrawBackground(ByVal g As Graphics, ByVal r As Rectangle)
         Dim buffer As LinearGradientBrush = New LinearGradientBrush(Me.ClientRectangle, Me.BackColor, Me.FadeColor, LinearGradientMode.ForwardDiagonal)
         g.FillRectangle(buffer, Me.ClientRectangle)
+        buffer.Dispose()
     End Sub
 
     Private Sub DrawItems(ByVal g As Graphics, ByVal r As Rectangle)

@@ -131,7 +131,7 @@ Public Class ProjectStructure
       Return m_selecteditem
     End Get
     Set(ByVal value As ProjectViewItem)
-      If Not m_selecteditem.Equals(value) Then
+      If Not Object.Equals(m_selecteditem, value) Then
         m_selecteditem = value
         Me.Invalidate()
 
@@ -515,6 +515,7 @@ Public Class ProjectStructure
     Dim cfBackground As LinearGradientBrush
     cfBackground = New LinearGradientBrush(Me.ClientRectangle, Me.BackColor, Me.FadeColor, LinearGradientMode.ForwardDiagonal)
     g.FillRectangle(cfBackground, Me.ClientRectangle)
+    cfBackground.Dispose()
   End Sub
 
   Private Sub DrawStructure(ByVal g As Graphics, ByVal r As Rectangle)
@@ -675,6 +676,7 @@ Public Class ProjectStructure
     MyBase.OnMouseDown(e)
 
     If Me.SelectedProject Is Nothing Then Exit Sub
+    If e.Y < 21 OrElse e.Y >= Me.Height - ListHeight Then Exit Sub
 
     ' Hit tests follow the drawing order and conditions, so collapsed children and a video with an
     ' empty FullPath cannot be selected. A miss keeps the current selection, and clicks on the

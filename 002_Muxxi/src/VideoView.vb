@@ -16,7 +16,7 @@ Public Class VideoView
         Set(ByVal value As Muxxi.Data.Video)
             ' Redraws only when Equals reports a different video, so assigning an equal one does
             ' nothing.
-            If Not m_video.Equals(value) Then
+            If Not Object.Equals(m_video, value) Then
                 m_video = value
                 Refresh()
             End If

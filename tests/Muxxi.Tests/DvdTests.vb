@@ -73,7 +73,7 @@ Public Class DvdTests
         Dim Project As Project = TwoMovies(ProjectType.DVD, Folder)
         Project.CreateDVDMenu = True
         Dim Distance As Short = Muxxi.Settings.DVDMenu.MovieDistance
-        Muxxi.Settings.DVDMenu.MovieDistance = 400
+        Muxxi.Settings.DVDMenu.MovieDistance = 550
         Try
             Dim Log As String = RunQueue(Project)
 

@@ -4,7 +4,8 @@ Public Class MpgTests
     <Fact>
     Sub MpgProjectIsMuxedByMplexWithItsLogFiles()
         Dim Folder As String = NewFolder()
-        Dim Project As Project = NewProject(ProjectType.MPG, Folder & "/out", Media.Video(Folder & "/Film_0.mpv"), Media.Mp2(Folder & "/Film_0.mp2"), Media.Ac3(Folder & "/Film_0.ac3"))
+        ' The video's extension in upper case, as some recorders write it.
+        Dim Project As Project = NewProject(ProjectType.MPG, Folder & "/out", Media.Video(Folder & "/Film_0.MPV"), Media.Mp2(Folder & "/Film_0.mp2"), Media.Ac3(Folder & "/Film_0.ac3"))
         Project.Text = "Film"
 
         Dim Log As String = RunQueue(Project)
@@ -13,6 +14,8 @@ Public Class MpgTests
         Assert.True(New FileInfo(Folder & "/out/Film_0.mpg").Length > 100000)
         Dim Mplex As String = File.ReadAllText(Folder & "/out/Film_Process.txt")
         Assert.Contains("Found 2 audio streams, 1 video streams", Mplex)
+        ' mplex's first line is logged too.
+        Assert.Contains("mplex version", Mplex)
         Assert.Contains("Erstelle 'Film_0.mpg'", File.ReadAllText(Folder & "/out/Film_Muxxi.txt"))
         ' The queue is worked off and its file is gone.
         Assert.False(File.Exists(Muxxi.Settings.Programm.XMLBatchFile.Replace("\", "/")))

@@ -213,6 +213,8 @@ Public Class ProjectWindowTests
                                                              Dim DVD As Muxxi.Settings.Panel_DVD = Member(Settings, "DVD")
                                                              Assert.Equal(Muxxi.Settings.DVD.FilmLength, DVD.FilmLength)
                                                              DVD.FilmLength = 120
+                                                             ' A cleared chapter length reads as 0.
+                                                             DirectCast(Member(DVD, "txtChapterLength"), TextBox).Text = String.Empty
                                                              DirectCast(Member(Settings, "Output"), Muxxi.Settings.Panel_Output).Type = ProjectType.MPG
                                                              Settings.btnOK.PerformClick()
                                                          End Sub)
@@ -220,6 +222,7 @@ Public Class ProjectWindowTests
                         End Sub)
         Assert.Equal({"Panel_Output", "Panel_Temp", "Panel_Udrec", "Panel_Automatical", "Panel_LOG", "Panel_DVD", "Panel_DVDMenu", "Panel_Files"}, Panels.ToArray(GetType(String)))
         Assert.Contains("Film Length=120", File.ReadAllText(Path.Combine(Application.StartupPath, "Muxxi.ini")))
+        Assert.Contains("Chapter Length=0", File.ReadAllText(Path.Combine(Application.StartupPath, "Muxxi.ini")))
         Try
             InProjectWindow(Sub(Dialog)
                                 Assert.Equal("120", Dialog.txtFilmLength.Text)
@@ -227,6 +230,7 @@ Public Class ProjectWindowTests
                             End Sub)
         Finally
             Muxxi.Settings.DVD.FilmLength = 210
+            Muxxi.Settings.DVD.ChapterLength = 5
             Muxxi.Settings.Output.Type = ProjectType.DVD
             Muxxi.Settings.Functions.Write()
         End Try

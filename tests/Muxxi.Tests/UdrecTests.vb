@@ -26,12 +26,20 @@ Public Class UdrecTests
     <Fact>
     Sub EsProjectWritesTheConvertedStreamsToTheOutputFolder()
         Dim Folder As String = NewFolder()
-        Dim Log As String = RunQueue(PesProject(ProjectType.ES, Folder, True))
+        Dim Project As Project = PesProject(ProjectType.ES, Folder, True)
+        ' Each movie of the project is converted.
+        Directory.CreateDirectory(Folder & "/zwei")
+        Dim Second As New Movie()
+        Second.SetVideoFile = Media.Pes(Folder & "/zwei/Auf.vpes", Folder & "/v.es", &HE0)
+        Second.InputType = InputType.PES
+        Project.AddMovie(Second)
+        Dim Log As String = RunQueue(Project)
 
         Assert.Contains("PES zu ES-Konvertierung abgeschlossen", Log)
         Assert.Equal(File.ReadAllBytes(Folder & "/v.es"), File.ReadAllBytes(Folder & "/out/Aufnahme01.mpv"))
         Assert.Equal(File.ReadAllBytes(Folder & "/a.es"), File.ReadAllBytes(Folder & "/out/Aufnahme02.mp2"))
         Assert.Equal(File.ReadAllBytes(Folder & "/b.es"), File.ReadAllBytes(Folder & "/out/Aufnahme03.ac3"))
+        Assert.Equal(File.ReadAllBytes(Folder & "/v.es"), File.ReadAllBytes(Folder & "/out/Auf01.mpv"))
     End Sub
 
     <Fact>
@@ -44,6 +52,21 @@ Public Class UdrecTests
         Assert.True(File.Exists(Folder & "/out/Aufnahme.mpg"))
         ' The ES files of the conversion are deleted (Temp setting "Delete ES-Files").
         Assert.Empty(Directory.GetFiles(Folder & "/temp", "Aufnahme0*"))
+    End Sub
+
+    <Fact>
+    Sub DvdOfRecordingsWhoseNamesBeginAlike()
+        Dim Folder As String = NewFolder()
+        Dim Project As Project = PesProject(ProjectType.DVD, Folder, True)
+        Project.Movies(0).Text = "Auf"
+        Directory.CreateDirectory(Folder & "/zwei")
+        Dim Second As New Movie()
+        Second.SetVideoFile = Media.Pes(Folder & "/zwei/Aufnahme.vpes", Folder & "/v.es", &HE0)
+        Second.InputType = InputType.PES
+        Project.AddMovie(Second)
+
+        ' Deleting the ES files of "Auf" after its mplex run leaves those of "Aufnahme".
+        Assert.Contains("DVD-Struktur erstellt", InTemp(Folder, Project))
     End Sub
 
     <Fact>

@@ -187,10 +187,11 @@ Namespace Data
                 OUTPUT.LOG.WriteLine("Standard Einstellungen werden verwendet", Images.Icon.None)
             Else
                 OUTPUT.LOG.WriteLine("Versuche 'Jack The Grabber' LOG-Datei zu öffnen", Images.Icon.Info)
+                Dim sr As IO.StreamReader = Nothing
                 Try
                     ' If the JackLog path is missing or unreadable, this throws into the Catch,
                     ' and the defaults are used.
-                    Dim sr As New IO.StreamReader(JackLog, System.Text.Encoding.Default)
+                    sr = New IO.StreamReader(JackLog, System.Text.Encoding.Default)
                     Dim sL As String, i As Int16
                     While sr.Peek > -1
                         sL = sr.ReadLine
@@ -225,6 +226,7 @@ Namespace Data
                     End While
                     sr.Close()
                 Catch
+                    If sr IsNot Nothing Then sr.Close()
                     OUTPUT.LOG.WriteLine("LOG-Datei konnte nicht verarbeitet werden", Images.Icon.Error)
                     OUTPUT.LOG.WriteLine("Standard Einstellungen werden verwendet", Images.Icon.None)
                 End Try

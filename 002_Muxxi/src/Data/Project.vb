@@ -254,26 +254,26 @@ Namespace Data
                         If Movie.OnlyVideo Then Movie.GetAudioStreams(Input)
                 End Select
 
-                ' Processing goes on only for non-ES types while the status is neither Abort nor
-                ' Error. An ES project ends here, inside the loop.
-                If Type <> ProjectType.ES AndAlso Not Muxxi.OUTPUT.LOG.LogDialog.Status = ProcessStatusEnum.Abort AndAlso Not Muxxi.OUTPUT.LOG.LogDialog.Status = ProcessStatusEnum.Error Then
+                ' Processing goes on while the status is neither Abort nor Error.
+                If Not Muxxi.OUTPUT.LOG.LogDialog.Status = ProcessStatusEnum.Abort AndAlso Not Muxxi.OUTPUT.LOG.LogDialog.Status = ProcessStatusEnum.Error Then
                 Else
                     Exit Sub
                 End If
 
             Next Movie
+            ' An ES project ends once all of its movies are converted.
+            If Type = ProjectType.ES Then Exit Sub
 
             Muxxi.OUTPUT.LOG.WriteLine("Folgende Dateien werden verarbeitet:", Images.Icon.Input)
 
             Dim ext As String
             For Each Movie As Movie In Movies
-                ext = Path.GetExtension(Movie.Video.FullPath)
-                ' The comparison is case-sensitive, so a video named ".MPV" is rejected here.
+                ext = Path.GetExtension(Movie.Video.FullPath).ToLower
                 If ext = ".mpv" OrElse ext = ".m2v" Then
                     Muxxi.OUTPUT.LOG.WriteLine(String.Format("Titel {0:d}: {1}", Movies.IndexOf(Movie) + 1, Movie.Video.FileName), Images.Icon.Video)
                     Dim extAudio As String
                     For Each Audio As Audio In Movie.Audios
-                        extAudio = Path.GetExtension(Audio.FullPath)
+                        extAudio = Path.GetExtension(Audio.FullPath).ToLower
                         ' A bad audio file sets Error, but the loop keeps listing the other files.
                         ' The check after the inner loop then ends the run.
                         If extAudio = ".ac3" OrElse extAudio = ".mp2" OrElse extAudio = ".mpa" Then
@@ -291,7 +291,7 @@ Namespace Data
                 If Muxxi.OUTPUT.LOG.LogDialog.Status = ProcessStatusEnum.Abort OrElse Muxxi.OUTPUT.LOG.LogDialog.Status = ProcessStatusEnum.Error Then Exit Sub
                 Muxxi.OUTPUT.LOG.EmptyLine()
             Next Movie
-            ' Same gate as in the conversion loop. Reaching mplex needs a valid video and valid
+            ' Same gate as after the conversion loop. Reaching mplex needs a valid video and valid
             ' audio for every movie.
             If Type <> ProjectType.ES AndAlso Not Muxxi.OUTPUT.LOG.LogDialog.Status = ProcessStatusEnum.Abort AndAlso Not Muxxi.OUTPUT.LOG.LogDialog.Status = ProcessStatusEnum.Error Then
             Else
@@ -393,7 +393,7 @@ Namespace Data
 
 #Region "STARTEN des UDREC-Vorgangs"
             'delete existing MPV
-            Dim Files() As String = Functions.GetFiles(New DirectoryInfo(outputpfad), String.Format("{0}*.MPV", Movie.Text))
+            Dim Files() As String = Functions.GetFiles(New DirectoryInfo(outputpfad), String.Format("{0}??.MPV", Movie.Text))
             ' Old .MPV files of this movie are deleted so that the progress watcher and the later
             ' search for the largest part only see files from this run.
             For Each File As String In Files
@@ -414,6 +414,7 @@ Namespace Data
 
             Muxxi.OUTPUT.ProjectProcessing.Start(sStartParams, Muxxi.OUTPUT.ProjectProcessing.Type.udrec)
             Watcher.EnableRaisingEvents = False
+            Watcher.Dispose()
             Watcher = Nothing
 #End Region
 
@@ -425,7 +426,7 @@ Namespace Data
 
             Dim AdditionalFilename As String
             AudioFolder = New DirectoryInfo(outputpfad)
-            Dim Files2() As String = Functions.GetFiles(AudioFolder, String.Format("{0}*.mpv", Movie.Text))
+            Dim Files2() As String = Functions.GetFiles(AudioFolder, String.Format("{0}??.mpv", Movie.Text))
             Dim LongestFile As String = ""
             Dim LongestFileSize As Long
             For Each File As String In Files2
@@ -535,6 +536,7 @@ Namespace Data
                 AddHandler Watcher.Changed, AddressOf FileSize_Changed
                 Muxxi.OUTPUT.ProjectProcessing.Start(sInputParams, Muxxi.OUTPUT.ProjectProcessing.Type.mplex)
                 Watcher.EnableRaisingEvents = False
+                Watcher.Dispose()
                 Watcher = Nothing
 
                 If Muxxi.OUTPUT.LOG.LogDialog.Status = ProcessStatusEnum.Abort OrElse Muxxi.OUTPUT.LOG.LogDialog.Status = ProcessStatusEnum.Error Then Exit Sub
@@ -542,7 +544,7 @@ Namespace Data
                 ' Only PES input produces ES files of its own in Temp. For other input types the
                 ' ES files are the user's source files and are kept.
                 If Movie.InputType = InputType.PES AndAlso Settings.Temp.DeleteES Then
-                    Dim Files() As String = Functions.GetFiles(New DirectoryInfo(Temp), String.Format("{0}*.mpv;{0}*.mp2;{0}*.ac3;{0}*.idd", Movie.Text))
+                    Dim Files() As String = Functions.GetFiles(New DirectoryInfo(Temp), String.Format("{0}??.mpv;{0}??.mp2;{0}??.ac3;{0}*.idd", Movie.Text))
                     For Each File As String In Files
                         System.IO.File.Delete(File)
                     Next
@@ -575,9 +577,10 @@ Namespace Data
             BackgroundGraphic.CompositingQuality = Drawing2D.CompositingQuality.HighQuality
 
             If Not Settings.DVDMenu.Background = String.Empty Then 'Hintergrund
-                Dim ImagePic As New Bitmap(Settings.DVDMenu.Background)
+                Dim Original As New Bitmap(Settings.DVDMenu.Background)
                 ' The background is stretched to 720x576 whatever its aspect ratio.
-                ImagePic = New Bitmap(ImagePic, 720, 576)
+                Dim ImagePic As New Bitmap(Original, 720, 576)
+                Original.Dispose()
                 ImagePic.SetResolution(75, 80)
                 BackgroundGraphic.DrawImage(ImagePic, 0, 0)
                 ImagePic.Dispose()
@@ -714,8 +717,8 @@ Namespace Data
                     iY = CShort(iY + Settings.DVDMenu.MovieDistance + Settings.DVDMenu.ButtonHeight)
                 End If
 
-                'Bottom of the menu is reached: stop
-                If iY + iMovieHeight > 570 Then
+                'Bottom of the menu is reached before the next movie: stop
+                If iY + iMovieHeight > 570 AndAlso Movie IsNot Movies(Movies.Count - 1) Then
                     Muxxi.OUTPUT.LOG.WriteLine("Menü kann auf Grund der Filmanzahl nicht erstellt werden!", Images.Icon.Error)
                     CreateDVDMenu = False
                     Exit Sub
@@ -1083,10 +1086,12 @@ Namespace Data
                 Loop While TempReadArray.Length > 0
 
                 BinaryReader.Close()
+                If Muxxi.OUTPUT.LOG.LogDialog.Status = ProcessStatusEnum.Abort OrElse Muxxi.OUTPUT.LOG.LogDialog.Status = ProcessStatusEnum.Error Then Exit For
             Next
             BinaryWriter.Close()
 
             Watcher.EnableRaisingEvents = False
+            Watcher.Dispose()
             Watcher = Nothing
 
             If Muxxi.OUTPUT.LOG.LogDialog.Status = ProcessStatusEnum.Abort OrElse Muxxi.OUTPUT.LOG.LogDialog.Status = ProcessStatusEnum.Error Then Exit Sub

@@ -37,6 +37,7 @@ Public Class ProjectProcessing
    ''' thread has finished, pumping UI messages meanwhile so the dialog stays responsive.
    ''' </summary>
    Public Shared Sub Start(ByVal Arguments As String, ByVal Process As Type)
+      If WorkingProcess IsNot Nothing Then WorkingProcess.Dispose()
       WorkingProcess = New System.Diagnostics.Process
       ProcessType = Process
 
@@ -149,11 +150,11 @@ Public Class ProjectProcessing
       End If
       Dim strLine As String = Reader.ReadLine
       Try
-         ' A length is never negative, so the loop ends only through an exception, for instance
-         ' when ReadLine returns Nothing at end of stream. The empty Catch then ends the thread
-         ' quietly.
+         ' A length is never negative, so the loop ends only through an exception, when ReadLine
+         ' returns Nothing at end of stream. The empty Catch then ends the thread quietly. A
+         ' handler that fails on a line does not end the reading.
          Do While Not strLine.Length < 0
-            strLine = Reader.ReadLine
+            Try
             Select Case ProcessType
                Case Type.dvdauthor
                   Dim DvdauthorWriter As New WriteLine(AddressOf Dvdauthor)
@@ -176,6 +177,9 @@ Public Class ProjectProcessing
                   Dim UdrecWriter As New WriteLine(AddressOf Udrec)
                   LOG.LogDialog.Invoke(UdrecWriter, New Object() {strLine})
             End Select
+            Catch
+            End Try
+            strLine = Reader.ReadLine
          Loop
       Catch
       End Try
@@ -246,7 +250,7 @@ Public Class ProjectProcessing
       temp = Format(Result.Hours, "00") & ":" & _
              Format(Result.Minutes, "00") & ":" & _
              Format(Result.Seconds, "00") & "," & _
-             Format(Result.Milliseconds / 10, "00")
+             Format(Result.Milliseconds \ 10, "00")
       Return temp
    End Function
 
@@ -262,7 +266,7 @@ Public Class ProjectProcessing
          GetTimespan = System.TimeSpan.Parse(Time)
       Catch
          STime = Time.Split(":"c)
-         Hours = STime(0) / 24
+         Hours = STime(0) \ 24
          Minutes = STime(0) Mod 24
          Time = String.Format("{0:d2}.{1:d2}:{2}:{3}", Hours, Minutes, STime(1), STime(2))
          GetTimespan = System.TimeSpan.Parse(Time)

@@ -141,8 +141,9 @@ Public Class XMLBatchFile
 
             CurAudios = CurMovie.Item("Audios")
             For Each CurAudio In CurAudios
+               Audio = Nothing
                Audio = New Data.Audio(CurAudio.Item("FullPath").InnerText, Data.LanguageList.GetLanguageByCode(CurAudio.Item("Language").InnerText))
-               Movie.AddAudio(Audio)
+               If Audio IsNot Nothing Then Movie.AddAudio(Audio)
             Next
             Projekt.AddMovie(Movie)
          Next

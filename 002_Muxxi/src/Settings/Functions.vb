@@ -163,6 +163,9 @@ Public Class Functions
         INI.Write(Section, "Save and Close Log", LOG.SaveAndCloseLOG)
         INI.Write(Section, "Minimize Log at start", CStr(LOG.MinimizeLOG))
         INI.Write(Section, "Save Log in", CStr(LOG.Folder))
+        '   Tipps:
+        Section = "Tipps"
+        INI.Write(Section, "SHIFT for OnlyVideo", CStr(Tipps.SHIFT_OnlyVideo))
     End Sub
 End Class
 

@@ -35,9 +35,9 @@ Public Class Panel_DVD : Inherits UserControl
 
     Friend Property FilmLength() As Short
         Get
-            ' Empty text throws InvalidCastException, and values above 32767 throw
-            ' OverflowException, because the key filter allows any number of digits.
-            Return CShort(Me.txtFilmLength.Text)
+            ' Empty text reads as 0, and values above 32767, which the key filter lets through
+            ' because it allows any number of digits, as 32767.
+            Return CShort(Math.Min(Val(Me.txtFilmLength.Text), Short.MaxValue))
         End Get
         Set(ByVal a_length As Short)
             Me.txtFilmLength.Text = CStr(a_length)
@@ -46,8 +46,8 @@ Public Class Panel_DVD : Inherits UserControl
 
     Friend Property ChapterLength() As Short
         Get
-            ' Same conversion as FilmLength: empty text or a value above 32767 throws.
-            Return CShort(Me.txtChapterLength.Text)
+            ' Same conversion as FilmLength.
+            Return CShort(Math.Min(Val(Me.txtChapterLength.Text), Short.MaxValue))
         End Get
         Set(ByVal value As Short)
             Me.txtChapterLength.Text = CStr(value)
@@ -93,6 +93,7 @@ Public Class Panel_DVD : Inherits UserControl
         If dialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             Me.StandardLanguage = dialog.SelectedCode
         End If
+        dialog.Dispose()
     End Sub
 
     Private Sub btnOrgLang_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOrgLang.Click
@@ -102,6 +103,7 @@ Public Class Panel_DVD : Inherits UserControl
         If dialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             Me.OriginalLanguage = dialog.SelectedCode
         End If
+        dialog.Dispose()
     End Sub
 
     Private Sub txtChapterLength_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtChapterLength.KeyPress

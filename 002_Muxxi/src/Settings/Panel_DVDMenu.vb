@@ -399,12 +399,13 @@ Public Class Panel_DVDMenu
         'Hintergrund auf DVD-Menü aufbringen
         If Not (Background = String.Empty) Then
             Try
-                Dim w_Background As New Bitmap(Background)
+                Dim Original As New Bitmap(Background)
 
                 ' The picture is stretched to exactly 720 x 576 whatever its aspect ratio. It gets
                 ' the canvas resolution so that DrawImage(image, x, y), which scales by the ratio
                 ' of resolutions, draws it pixel for pixel.
-                w_Background = New Bitmap(w_Background, 720, 576)
+                Dim w_Background As New Bitmap(Original, 720, 576)
+                Original.Dispose()
                 w_Background.SetResolution(75, 80)
                 grfxDVD.DrawImage(w_Background, 0, 0)
                 w_Background.Dispose()
@@ -523,10 +524,11 @@ Public Class Panel_DVDMenu
             Else
                 y = CType(y + (MovieDistance + ButtonHeight), Int16)
             End If
-            ' Stops once the next entry would reach past 570 (576 minus a 6 px margin). The
+            ' Stops once a next entry would reach past 570 (576 minus a 6 px margin). The
             ' preview window is then not shown at all.
-            If y + TextSize.Height > (576 - 6) Then
+            If y + TextSize.Height > (576 - 6) AndAlso Movie IsNot SelectedProject.Movies(SelectedProject.Movies.Count - 1) Then
                 MsgBox("DVD-Menü kann wegen der Filmanzahl nicht erstellt werden!" & vbCrLf & vbCrLf & "Versuch mal eine kleinere Schrift.", MsgBoxStyle.OKOnly & MsgBoxStyle.Information, "DVD-Menüvorschau")
+                bmpBackground.Dispose() : ShowDVDMenu.Dispose()
                 Exit Sub
             End If
         Next
@@ -607,6 +609,7 @@ Public Class Panel_DVDMenu
                 Next
             End If
         End With
+        tmpDVDAlignDialog.Dispose()
     End Sub
 End Class
 End Namespace

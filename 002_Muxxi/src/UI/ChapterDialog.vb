@@ -82,7 +82,7 @@ Namespace UI
                             .Title = "Kapitelliste öffnen"
                             .RestoreDirectory = True
                             .AddExtension = True
-                            .CheckFileExists = False
+                            .CheckFileExists = True
                             .FileName = "Kapitelliste.txt"
                         End With
                         If .ShowDialog() = DialogResult.OK Then

@@ -26,7 +26,10 @@ Public Class MPEG2Preview
 
     Private Sub Command_GoTo_Click(ByVal sender As Object, ByVal eventArgs As EventArgs)
         Dim NewLong As Long
-        NewLong = InputBox("New fileposition (in bytes!)?", "Set Filepointer to new position", 0)
+        Dim Answer As String = InputBox("New fileposition (in bytes!)?", "Set Filepointer to new position", 0)
+        ' Cancel or an empty answer leaves the position as it is.
+        If Not IsNumeric(Answer) Then Exit Sub
+        NewLong = Answer
         Me.MPEG2Decoder.GoToPosition(NewLong)
         Me.MPEG2Decoder.DecodeFrame()
     End Sub

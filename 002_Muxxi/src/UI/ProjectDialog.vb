@@ -471,6 +471,7 @@ Public Class ProjectDialog
                 Else
                     MessageBox.Show("Mehrere Filme in einem Projekt sind nur bei einer DVD möglich." & ChrW(13) & ChrW(10) & _
                         "Bitte legen Sie für den zweiten Film ein neues Projekt an, um" & ChrW(13) & ChrW(10) & "eine gleichzeitige Verarbeitung zu ermöglichen.", "Muxxi", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    ResumeLayout()
                     Exit Sub
                 End If
             Case MessageResultEnum.Add
@@ -573,6 +574,7 @@ Public Class ProjectDialog
         If fx.ProjectStructure1.Projects.Count <> 0 Then fx.ProjectStructure1.SelectedProject = fx.ProjectStructure1.Projects.Item(0)
         fx.ProjectStructure1.EndUpdate()
         fx.ShowDialog()
+        fx.Dispose()
     End Sub
     Private Sub mniAbout_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mniAbout.Click
         AboutDialog.ShowDialog()

@@ -47,7 +47,7 @@ Public Class ProjectList
                     ' 76, which lines the item's bottom up with the view's bottom.
                     Me.AutoScrollPosition = New Drawing.Point(0, Value.Location.Y + Value.Height + Math.Abs(Me.AutoScrollPosition.Y) - Me.Height)
                 ElseIf Value.Location.Y < 0 Then
-                    Me.AutoScrollPosition = New Drawing.Point(0, 0 - Value.Location.Y)
+                    Me.AutoScrollPosition = New Drawing.Point(0, Math.Abs(Me.AutoScrollPosition.Y) + Value.Location.Y)
                 End If
             End If
         End Set

@@ -107,8 +107,8 @@ Public Class ProjectListItem
         sfPath.Trimming = StringTrimming.EllipsisPath
 
         ' EllipsisPath trims the middle of the path and keeps its end; the box starts at x 250 and
-        ' is Width − 245 wide, e.g. 155 pixels in a 400-pixel control.
-        e.Graphics.DrawString(Project.OutputPath, Font, New SolidBrush(ForeColor), New RectangleF(250, 0, Width - 245, 20), sfPath)
+        ' is Width − 250 wide, e.g. 150 pixels in a 400-pixel control.
+        e.Graphics.DrawString(Project.OutputPath, Font, New SolidBrush(ForeColor), New RectangleF(250, 0, Width - 250, 20), sfPath)
     End Sub
 End Class
 End Namespace

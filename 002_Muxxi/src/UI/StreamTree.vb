@@ -173,8 +173,8 @@ Namespace UI
                 End With
             End If
             Select Case SelectedMovie.InputType
-                Case InputType.PES : ODialog.FilterIndex = 1
-                Case InputType.ES : ODialog.FilterIndex = 2
+                Case InputType.PES : ODialog.FilterIndex = 2
+                Case InputType.ES : ODialog.FilterIndex = 1
                 Case InputType.NOCHOOSE : ODialog.FilterIndex = 3
             End Select
 

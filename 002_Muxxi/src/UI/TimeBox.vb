@@ -98,7 +98,7 @@ Public Class TimeBox
             End If
             ' Pasted text can bypass the key filter, so it is checked again here. Cancel keeps
             ' focus in the box.
-            If Not IsNumeric(.Text) Then
+            If Not IsNumeric(.Text) OrElse Val(.Text) < 0 Then
                 e.Cancel = True
                 Exit Sub
             End If
