@@ -291,8 +291,8 @@ Namespace Data
                 If Muxxi.OUTPUT.LOG.LogDialog.Status = ProcessStatusEnum.Abort OrElse Muxxi.OUTPUT.LOG.LogDialog.Status = ProcessStatusEnum.Error Then Exit Sub
                 Muxxi.OUTPUT.LOG.EmptyLine()
             Next Movie
-            ' Same gate as after the conversion loop. Reaching mplex needs a valid video and valid
-            ' audio for every movie.
+            ' An ES project has ended after its conversion. Reaching mplex needs a valid video and
+            ' valid audio for every movie.
             If Type <> ProjectType.ES AndAlso Not Muxxi.OUTPUT.LOG.LogDialog.Status = ProcessStatusEnum.Abort AndAlso Not Muxxi.OUTPUT.LOG.LogDialog.Status = ProcessStatusEnum.Error Then
             Else
                 Exit Sub
