@@ -84,8 +84,8 @@ Module Media
 
     ''' <summary>
     ''' Wraps an elementary stream into MPEG-2 PES packets of the given stream id (E0 video, C0
-    ''' MPEG audio, BD AC3) with no optional header fields, as a recording's .vpes and .apes files;
-    ''' Size bytes of the stream a packet.
+    ''' MPEG audio, BD AC3) with no optional header fields, as a recording's .vpes and .apes files,
+    ''' Size bytes of the stream in each packet.
     ''' </summary>
     Function Pes(ByVal FileName As String, ByVal Source As String, ByVal StreamId As Byte, Optional ByVal Size As Integer = 2000) As String
         Dim Data() As Byte = File.ReadAllBytes(Source)

@@ -13,6 +13,17 @@ Public Class UdrecTests
         Return Project
     End Function
 
+    ''' <summary>
+    ''' A second recording of the same video, Name.vpes in a folder of its own, without audio.
+    ''' </summary>
+    Private Shared Function SecondRecording(ByVal Folder As String, ByVal Name As String) As Movie
+        Directory.CreateDirectory(Folder & "/zwei")
+        Dim Movie As New Movie()
+        Movie.SetVideoFile = Media.Pes(Folder & "/zwei/" & Name & ".vpes", Folder & "/v.es", &HE0)
+        Movie.InputType = InputType.PES
+        Return Movie
+    End Function
+
     Private Shared Function InTemp(ByVal Folder As String, ByVal Project As Project) As String
         Muxxi.Settings.Temp.Use = True
         Muxxi.Settings.Temp.Folder = Folder & "/temp"
@@ -28,11 +39,7 @@ Public Class UdrecTests
         Dim Folder As String = NewFolder()
         Dim Project As Project = PesProject(ProjectType.ES, Folder, True)
         ' Each movie of the project is converted.
-        Directory.CreateDirectory(Folder & "/zwei")
-        Dim Second As New Movie()
-        Second.SetVideoFile = Media.Pes(Folder & "/zwei/Auf.vpes", Folder & "/v.es", &HE0)
-        Second.InputType = InputType.PES
-        Project.AddMovie(Second)
+        Project.AddMovie(SecondRecording(Folder, "Auf"))
         Dim Log As String = RunQueue(Project)
 
         Assert.Contains("PES zu ES-Konvertierung abgeschlossen", Log)
@@ -59,11 +66,7 @@ Public Class UdrecTests
         Dim Folder As String = NewFolder()
         Dim Project As Project = PesProject(ProjectType.DVD, Folder, True)
         Project.Movies(0).Text = "Auf"
-        Directory.CreateDirectory(Folder & "/zwei")
-        Dim Second As New Movie()
-        Second.SetVideoFile = Media.Pes(Folder & "/zwei/Aufnahme.vpes", Folder & "/v.es", &HE0)
-        Second.InputType = InputType.PES
-        Project.AddMovie(Second)
+        Project.AddMovie(SecondRecording(Folder, "Aufnahme"))
 
         ' Deleting the ES files of "Auf" after its mplex run leaves those of "Aufnahme".
         Assert.Contains("DVD-Struktur erstellt", InTemp(Folder, Project))
