@@ -4,11 +4,11 @@ Class Bitweise
             Dim offset As Integer = 0
             ' Sum the top n bits into a mask; the arithmetic shift fills exactly these with
             ' ones.
-            For p As Integer = 31 To CInt(32 - n) Step -1
+            For p As Integer = 31 To 32 - n Step -1
                 offset += 1 << p
             Next
             ' Subtracting the mask clears those ones: -8 >> 28 is -1, minus -16 gives 15.
-            Return Math.Abs(CInt(val >> n) - offset)
+            Return Math.Abs((val >> n) - offset)
         Else
             ' Non-negative values already shift in zeros.
             Return val >> n

@@ -93,17 +93,12 @@ Public Class ScanFile
     End Function
 
     Private Function GetFileType(ByVal FileName As String, ByVal Pos As Long) As FileType
-        Dim BuffPos As Long = 0
-        Dim BuffDiv100 As Integer = buffersize / 100
         Dim BuffDiv50 As Integer = buffersize / 50
         Dim BuffDiv10 As Integer = buffersize / 10
-        Dim BuffDiv4 As Integer = buffersize / 4
         Dim BuffMinus64 As Integer = buffersize - 65536
-        Dim i, j, k, l, m, n, nn, nnn As Integer
+        Dim i, j As Integer
         Dim buf(0 To buffersize - 1) As Byte
-        Dim ms As New MemoryStream
         Dim f As New FileInfo(FileName)
-        Dim len As Long = f.Length
         Dim br As BinaryReader
 
         br = New BinaryReader(f.Open(FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
@@ -235,7 +230,7 @@ Public Class ScanFile
             d = a + 6 + IIf(c = False, 3 + (check(a + 8) And 255), 0)
             Dim e As Integer = b - IIf(c = False, 3 + (check(a + 8) And 255), 0)
             If e < 0 OrElse d + e > check.Length Then Exit While
-            ms.Write(check, d + 0, e)
+            ms.Write(check, d, e)
             a += (b + 6)
         End While
         Return ms.ToArray
@@ -251,7 +246,7 @@ Public Class ScanFile
         i = b
         While i < 500000
             If check(i) = &H0 AndAlso check(i + 1) = &H0 AndAlso check(i + 2) = &H1 Then
-                j = CType(255 And check(i + 3), Integer)
+                j = 255 And check(i + 3)
                 key = CStr(j)
                 If j = &HBA Then
                     k = IIf(((&HC0 And check(i + 4)) = &H0), 12, 14)
@@ -259,7 +254,7 @@ Public Class ScanFile
                     k = IIf(nullpacket, 2048, 6 + (((check(i + 4) And 255) << 8) Or (check(i + 5) And 255)))
                     If m.Contains(key) = False Then m.Add(key, New ScanObject(j))
                     l = CType(m(key), ScanObject)
-                    l.write(check, i + 6 + IIf(True, 3 + (check(i + 8) And 255), 0), k - IIf(True, 9 + (check(i + 8) And 255), 0))
+                    l.write(check, i + 9 + (check(i + 8) And 255), k - 9 - (check(i + 8) And 255))
                 ElseIf ((&HE0 And j) = &HC0) Then
                     k = 6 + (((check(i + 4) And 255) << 8) Or (check(i + 5) And 255))
                     If m.Contains(key) = False Then m.Add(key, New ScanObject(j))
@@ -269,7 +264,7 @@ Public Class ScanFile
                     k = 6 + (((check(i + 4) And 255) << 8) Or (check(i + 5) And 255))
                     If Not (check(i + 8) = &H24 OrElse Bitweise.RechtsOhne(check(i + 9 + &H24) And &HF0, 4) = &H1) Then
                         If Not vdr Then
-                            j = CType(255 And check(i + 9 + (check(i + 8) And 255)), Integer)
+                            j = 255 And check(i + 9 + (check(i + 8) And 255))
                             key = CStr(j)
                             check(i + 8) = 4 + (255 And check(i + 8))
                         End If
@@ -369,11 +364,9 @@ Public Class ScanFile
     End Function
 
     Private Function checkSup(ByVal check() As Byte) As Boolean
-        Dim i, j, k, l, m, n, o, p, q, r, s, t, u As Integer
-        Dim v() As String
+        Dim i, j, k, m, n, o, p, q, r, s, t As Integer
         For i = 0 To 10000
             If check(i) = &H53 AndAlso check(i + 1) = &H50 Then
-                l = (check(i + 10) And 255) << 8 Or (check(i + 11) And 255)
                 k = (check(i + 12) And 255) << 8 Or (check(i + 13) And 255)
                 j = (check(i + 12 + k) And 255) << 8 Or (check(i + 13 + k) And 255)
                 m = (check(i + 36 + k) And 255) << 8 Or (check(i + 37 + k) And 255)
