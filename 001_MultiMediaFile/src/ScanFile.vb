@@ -219,130 +219,130 @@ Public Class ScanFile
         Return False
     End Function
 
-    Private Function loadPES(ByVal check() As Byte, ByVal a As Integer) As Byte()
-        Dim b As Integer
-        Dim c As Boolean
-        Dim d As Integer
+    Private Function loadPES(ByVal check() As Byte, ByVal pos As Integer) As Byte()
+        Dim length As Integer
+        Dim mpeg1 As Boolean
+        Dim start As Integer
         Dim ms As New MemoryStream
-        While a < check.Length - 8
-            b = (check(a + 4) And 255) << 8 Or (check(a + 5) And 255)
-            c = (check(a + 6) And 128) = 0
-            d = a + 6 + IIf(c = False, 3 + (check(a + 8) And 255), 0)
-            Dim e As Integer = b - IIf(c = False, 3 + (check(a + 8) And 255), 0)
-            If e < 0 OrElse d + e > check.Length Then Exit While
-            ms.Write(check, d, e)
-            a += (b + 6)
+        While pos < check.Length - 8
+            length = (check(pos + 4) And 255) << 8 Or (check(pos + 5) And 255)
+            mpeg1 = (check(pos + 6) And 128) = 0
+            start = pos + 6 + IIf(mpeg1 = False, 3 + (check(pos + 8) And 255), 0)
+            Dim size As Integer = length - IIf(mpeg1 = False, 3 + (check(pos + 8) And 255), 0)
+            If size < 0 OrElse start + size > check.Length Then Exit While
+            ms.Write(check, start, size)
+            pos += (length + 6)
         End While
         Return ms.ToArray
     End Function
 
-    Private Sub loadMPG2(ByVal check() As Byte, ByVal b As Integer, ByVal vdr As Boolean, ByVal VideoFormat As VideoFormatType)
+    Private Sub loadMPG2(ByVal check() As Byte, ByVal start As Integer, ByVal vdr As Boolean, ByVal VideoFormat As VideoFormatType)
         Dim i As Integer
-        Dim j, k As Integer
+        Dim id, length As Integer
         Dim key As String
-        Dim l As ScanObject
-        Dim m As New Specialized.ListDictionary
-        k = 1
-        i = b
+        Dim stream As ScanObject
+        Dim streams As New Specialized.ListDictionary
+        length = 1
+        i = start
         While i < 500000
             If check(i) = &H0 AndAlso check(i + 1) = &H0 AndAlso check(i + 2) = &H1 Then
-                j = 255 And check(i + 3)
-                key = CStr(j)
-                If j = &HBA Then
-                    k = IIf(((&HC0 And check(i + 4)) = &H0), 12, 14)
-                ElseIf ((&HF0 And j) = &HE0) Then
-                    k = IIf(nullpacket, 2048, 6 + (((check(i + 4) And 255) << 8) Or (check(i + 5) And 255)))
-                    If m.Contains(key) = False Then m.Add(key, New ScanObject(j))
-                    l = CType(m(key), ScanObject)
-                    l.write(check, i + 9 + (check(i + 8) And 255), k - 9 - (check(i + 8) And 255))
-                ElseIf ((&HE0 And j) = &HC0) Then
-                    k = 6 + (((check(i + 4) And 255) << 8) Or (check(i + 5) And 255))
-                    If m.Contains(key) = False Then m.Add(key, New ScanObject(j))
-                    l = CType(m(key), ScanObject)
-                    l.write(check, i, k)
-                ElseIf j = &HBD Then
-                    k = 6 + (((check(i + 4) And 255) << 8) Or (check(i + 5) And 255))
+                id = 255 And check(i + 3)
+                key = CStr(id)
+                If id = &HBA Then
+                    length = IIf(((&HC0 And check(i + 4)) = &H0), 12, 14)
+                ElseIf ((&HF0 And id) = &HE0) Then
+                    length = IIf(nullpacket, 2048, 6 + (((check(i + 4) And 255) << 8) Or (check(i + 5) And 255)))
+                    If streams.Contains(key) = False Then streams.Add(key, New ScanObject(id))
+                    stream = CType(streams(key), ScanObject)
+                    stream.write(check, i + 9 + (check(i + 8) And 255), length - 9 - (check(i + 8) And 255))
+                ElseIf ((&HE0 And id) = &HC0) Then
+                    length = 6 + (((check(i + 4) And 255) << 8) Or (check(i + 5) And 255))
+                    If streams.Contains(key) = False Then streams.Add(key, New ScanObject(id))
+                    stream = CType(streams(key), ScanObject)
+                    stream.write(check, i, length)
+                ElseIf id = &HBD Then
+                    length = 6 + (((check(i + 4) And 255) << 8) Or (check(i + 5) And 255))
                     If Not (check(i + 8) = &H24 OrElse Bitweise.RechtsOhne(check(i + 9 + &H24) And &HF0, 4) = &H1) Then
                         If Not vdr Then
-                            j = 255 And check(i + 9 + (check(i + 8) And 255))
-                            key = CStr(j)
+                            id = 255 And check(i + 9 + (check(i + 8) And 255))
+                            key = CStr(id)
                             check(i + 8) = 4 + (255 And check(i + 8))
                         End If
-                        If m.Contains(key) = False Then m.Add(key, New ScanObject(j))
-                        l = CType(m(key), ScanObject)
-                        l.write(check, i, k)
+                        If streams.Contains(key) = False Then streams.Add(key, New ScanObject(id))
+                        stream = CType(streams(key), ScanObject)
+                        stream.write(check, i, length)
                     End If
-                ElseIf j = &HBB OrElse j = &HBC OrElse j = &HBE OrElse _
-                    j = &HBF OrElse (j >= &HF0 AndAlso j <= &HFF) Then
-                    k = 6 + (((check(i + 4) And 255) << 8) Or (check(i + 5) And 255))
+                ElseIf id = &HBB OrElse id = &HBC OrElse id = &HBE OrElse _
+                    id = &HBF OrElse (id >= &HF0 AndAlso id <= &HFF) Then
+                    length = 6 + (((check(i + 4) And 255) << 8) Or (check(i + 5) And 255))
                 Else
-                    k = 1
+                    length = 1
                 End If
             Else
-                k = 1
+                length = 1
             End If
-            i += k
+            i += length
         End While
-        For Each key In m.Keys
+        For Each key In streams.Keys
             Dim y As Integer = Int(key)
-            l = CType(m(key), ScanObject)
+            stream = CType(streams(key), ScanObject)
             If ((&HF0 And y) = &HE0) Then
                 Try
-                    checkVid(l.getData(), VideoFormat)
+                    checkVid(stream.getData(), VideoFormat)
                 Catch ex As Exception
                 End Try
             Else
                 Try
-                    checkPES(l.getData())
+                    checkPES(stream.getData())
                 Catch ex As Exception
                 End Try
             End If
         Next
-        m.Clear()
+        streams.Clear()
     End Sub
 
-    Private Sub loadPVA(ByVal check() As Byte, ByVal a As Integer)
-        Dim b, c As Integer
-        Dim d As String
-        Dim e As ScanObject
-        Dim f As New Specialized.ListDictionary
-        While a < 550000
-            b = (check(a + 6) And 255) << 8 Or (check(a + 7) And 255)
-            If a + 8 + (Bitweise.RechtsOhne(check(a + 5) And &H10, 4) * 4) + b > 700000 Then Exit While
-            c = check(a + 2) And 255
-            d = c
-            If f.Contains(d) = False Then f.Add(d, New ScanObject(c))
-            e = CType(f(d), ScanObject)
-            Select Case c
+    Private Sub loadPVA(ByVal check() As Byte, ByVal pos As Integer)
+        Dim length, id As Integer
+        Dim key As String
+        Dim stream As ScanObject
+        Dim streams As New Specialized.ListDictionary
+        While pos < 550000
+            length = (check(pos + 6) And 255) << 8 Or (check(pos + 7) And 255)
+            If pos + 8 + (Bitweise.RechtsOhne(check(pos + 5) And &H10, 4) * 4) + length > 700000 Then Exit While
+            id = check(pos + 2) And 255
+            key = id
+            If streams.Contains(key) = False Then streams.Add(key, New ScanObject(id))
+            stream = CType(streams(key), ScanObject)
+            Select Case id
                 Case 1
-                    e.write(check, a + 8 + (Bitweise.RechtsOhne(check(a + 5) And &H10, 4) * 4), b)
+                    stream.write(check, pos + 8 + (Bitweise.RechtsOhne(check(pos + 5) And &H10, 4) * 4), length)
                 Case Else
-                    e.write(check, a + 8, b)
+                    stream.write(check, pos + 8, length)
             End Select
-            a += (8 + b)
+            pos += (8 + length)
         End While
-        For Each key As String In f.Keys
+        For Each key In streams.Keys
 
-            e = CType(f(key), ScanObject)
+            stream = CType(streams(key), ScanObject)
             If key.Equals("1") Then
                 Try
-                    checkVid(e.getData())
+                    checkVid(stream.getData())
                 Catch ex As Exception
                 End Try
             Else
                 Try
-                    checkPES(e.getData())
+                    checkPES(stream.getData())
                 Catch ex As Exception
                 End Try
             End If
         Next
-        f.Clear()
+        streams.Clear()
     End Sub
 
     Private Function checkPES(ByVal check() As Byte) As Boolean
         Dim i As Integer
         Dim j As Integer
-        Dim k As Byte()
+        Dim payload As Byte()
         For i = 0 To 8000
             If check(i) = &H0 AndAlso check(i + 1) = &H0 AndAlso check(i + 2) = &H1 AndAlso _
                 ((&HE0 And check(i + 3)) = &HC0 OrElse check(i + 3) = &HBD) Then
@@ -353,8 +353,8 @@ Public Class ScanFile
                         MPEGAudio(loadPES(check, i))
                         Return True
                     ElseIf (check(i + 3) = &HBD AndAlso check(i + 3) = check(j + 3)) Then
-                        k = loadPES(check, i)
-                        If AC3Audio(k) = False Then DTSAudio(k)
+                        payload = loadPES(check, i)
+                        If AC3Audio(payload) = False Then DTSAudio(payload)
                         Return True
                     End If
                 End If
@@ -364,16 +364,16 @@ Public Class ScanFile
     End Function
 
     Private Function checkSup(ByVal check() As Byte) As Boolean
-        Dim i, j, k, m, n, o, p, q, r, s, t As Integer
+        Dim i, p, control, nextcontrol, lastcontrol, cmdstart, cmdend, x1, x2, y1, y2 As Integer
         For i = 0 To 10000
             If check(i) = &H53 AndAlso check(i + 1) = &H50 Then
-                k = (check(i + 12) And 255) << 8 Or (check(i + 13) And 255)
-                j = (check(i + 12 + k) And 255) << 8 Or (check(i + 13 + k) And 255)
-                m = (check(i + 36 + k) And 255) << 8 Or (check(i + 37 + k) And 255)
-                If k = j - 24 AndAlso j = m Then
-                    n = i + 14 + k
-                    o = n + 24
-                    For p = n To o - 1
+                control = (check(i + 12) And 255) << 8 Or (check(i + 13) And 255)
+                nextcontrol = (check(i + 12 + control) And 255) << 8 Or (check(i + 13 + control) And 255)
+                lastcontrol = (check(i + 36 + control) And 255) << 8 Or (check(i + 37 + control) And 255)
+                If control = nextcontrol - 24 AndAlso nextcontrol = lastcontrol Then
+                    cmdstart = i + 14 + control
+                    cmdend = cmdstart + 24
+                    For p = cmdstart To cmdend - 1
                         Select Case (check(p) And 255) - 1
                             Case 0
                                 p += 1
@@ -384,11 +384,11 @@ Public Class ScanFile
                             Case 5
                                 p += 4
                             Case 4
-                                q = ((check(p + 1) And 255) << 4) Or Bitweise.RechtsOhne(check(p + 2) And &HF0, 4)
-                                r = ((check(p + 2) And 15) << 8) Or (check(p + 3) And 255)
-                                s = ((check(p + 4) And 255) << 4) Or Bitweise.RechtsOhne(check(p + 5) And &HF0, 4)
-                                t = ((check(p + 5) And 15) << 8) Or (check(p + 6) And 255)
-                                pics = "up.left x" & q & ",y" & s & " @ size " & (r - q + 1) & "*" & (t - s + 1)
+                                x1 = ((check(p + 1) And 255) << 4) Or Bitweise.RechtsOhne(check(p + 2) And &HF0, 4)
+                                x2 = ((check(p + 2) And 15) << 8) Or (check(p + 3) And 255)
+                                y1 = ((check(p + 4) And 255) << 4) Or Bitweise.RechtsOhne(check(p + 5) And &HF0, 4)
+                                y2 = ((check(p + 5) And 15) << 8) Or (check(p + 6) And 255)
+                                pics = "up.left x" & x1 & ",y" & y1 & " @ size " & (x2 - x1 + 1) & "*" & (y2 - y1 + 1)
                                 Exit For
                             Case Else
                                 Exit For
