@@ -1,5 +1,3 @@
-Imports Muxxi.ILanguage
-
 Namespace Data
 ''' <summary>
 ''' NOCHOOSE is value 0, the default of any unassigned InputType.

@@ -1,5 +1,3 @@
-Imports Muxxi.ILanguage
-
 Namespace Data
 ''' <summary>
 ''' ES is value 0; inserting members earlier renumbers all later ones.

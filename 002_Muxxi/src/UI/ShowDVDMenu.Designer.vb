@@ -1,5 +1,3 @@
-Imports Muxxi.ILanguage
-
 Namespace UI
 Partial Class ShowDVDMenu
     Inherits System.Windows.Forms.Form

@@ -1,5 +1,3 @@
-Imports Muxxi.ILanguage
-
 Namespace UI
 ''' <summary>
 ''' The ShowDVDMenu-Form is a Dialog to view a DVDMenu.<br/>
