@@ -207,16 +207,16 @@ Namespace Data
                                     Select Case Hobit
                                         Case 0
                                             OUTPUT.LOG.WriteLine("Standard MP2-Audio wurde aufgenommen", Images.Icon.Audio)
-                                            Flag += 1
+                                            Flag += Settings.Automatical.Recorded.Standard
                                         Case 1
                                             OUTPUT.LOG.WriteLine("Original MP2-Audio wurde aufgenommen", Images.Icon.Audio)
-                                            Flag += 2
+                                            Flag += Settings.Automatical.Recorded.Original
                                         Case 3
                                             OUTPUT.LOG.WriteLine("Standard AC3-Audio wurde aufgenommen", Images.Icon.Audio)
-                                            Flag += 4
+                                            Flag += Settings.Automatical.Recorded.AC3
                                         Case Else
                                             OUTPUT.LOG.WriteLine("Original MP2-Audio wurde aufgenommen", Images.Icon.Audio)
-                                            Flag += 1
+                                            Flag += Settings.Automatical.Recorded.Standard
                                     End Select
                                 End If
                                 sL = sr.ReadLine

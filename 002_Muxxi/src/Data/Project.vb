@@ -401,7 +401,7 @@ Namespace Data
             Next
 
             'Get SIZE of OUTPUT-File
-            Muxxi.OUTPUT.LOG.LogDialog.ProgressMax = CInt(New FileInfo(Movie.Video.FullPath).Length / 1.048576E+06)
+            Muxxi.OUTPUT.LOG.LogDialog.ProgressMax = CInt(New FileInfo(Movie.Video.FullPath).Length / 1048576)
 
             'Progress bar
             Dim Watcher As New FileSystemWatcher(outputpfad, String.Format("{0}*.MPV", Movie.Text))
@@ -497,7 +497,7 @@ Namespace Data
             ' The Short sum and CShort limit progress to 32767 MiB. Larger totals overflow.
             Dim iSize As Short
             For Each file As String In files
-                iSize += CShort(New FileInfo(file).Length / 1.048576E+06)
+                iSize += CShort(New FileInfo(file).Length / 1048576)
             Next
             Muxxi.OUTPUT.LOG.LogDialog.ProgressValue = iSize
         End Sub
@@ -618,15 +618,15 @@ Namespace Data
             Dim ActualRect As RectangleF
 
             If Settings.DVDMenu.ShowDVDTitle Then 'Titel
-                ' 0 is near, 1 is centre, 2 is far. Other values leave the default alignment.
+                ' Unchecked is near, Checked centre, Indeterminate far. Other values keep the default.
                 Select Case Settings.DVDMenu.CenterTitle
-                    Case 1
+                    Case CheckState.Checked
                         SF.Alignment = StringAlignment.Center
                         SF.LineAlignment = StringAlignment.Center
-                    Case 0
+                    Case CheckState.Unchecked
                         SF.Alignment = StringAlignment.Near
                         SF.LineAlignment = StringAlignment.Near
-                    Case 2
+                    Case CheckState.Indeterminate
                         SF.Alignment = StringAlignment.Far
                         SF.LineAlignment = StringAlignment.Far
                 End Select
@@ -645,19 +645,19 @@ Namespace Data
             Dim FirstMovie As Movie = Movies(0)
 
 
-            ' SF is reused from the title. If CenterMovie is not 0-2, the title's alignment stays
-            ' in effect.
+            ' SF is reused from the title. If CenterMovie is none of these states, the title's
+            ' alignment stays in effect.
             SF.FormatFlags = StringFormatFlags.NoWrap
             Select Case Settings.DVDMenu.CenterMovie
-                Case 1
+                Case CheckState.Checked
                     SF.Alignment = StringAlignment.Center
                     SF.LineAlignment = StringAlignment.Center
 
-                Case 0
+                Case CheckState.Unchecked
                     SF.Alignment = StringAlignment.Near
                     SF.LineAlignment = StringAlignment.Near
 
-                Case 2
+                Case CheckState.Indeterminate
                     SF.Alignment = StringAlignment.Far
                     SF.LineAlignment = StringAlignment.Far
 
@@ -1051,7 +1051,7 @@ Namespace Data
             'Get SIZE of OUTPUT-File
             For Each FileInfo In FullDVDVOBs '(Array)
                 ' The size is counted in MiB. Example: three VOBs of 1 GiB each add up to 3072.
-                SumSize = CShort(SumSize + FileInfo.Length / 1.048576E+06)
+                SumSize = CShort(SumSize + FileInfo.Length / 1048576)
             Next
             Muxxi.OUTPUT.LOG.LogDialog.ProgressMax = SumSize
 
@@ -1126,7 +1126,7 @@ Namespace Data
         ''' Shared by the mplex and VOB watchers. Progress is the file size in MiB.
         ''' </summary>
         Private Sub FileSize_Changed(ByVal sender As System.Object, ByVal e As System.IO.FileSystemEventArgs)
-            Muxxi.OUTPUT.LOG.LogDialog.ProgressValue = CInt(New FileInfo(e.FullPath).Length / 1.048576E+06)
+            Muxxi.OUTPUT.LOG.LogDialog.ProgressValue = CInt(New FileInfo(e.FullPath).Length / 1048576)
         End Sub
     End Class
 End Namespace

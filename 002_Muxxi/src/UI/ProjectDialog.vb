@@ -469,8 +469,8 @@ Public Class ProjectDialog
                 If SelectedProject.Type = ProjectType.DVD Then
                     DropFiles(Files, False, OnlyVideo)
                 Else
-                    MessageBox.Show("Mehrere Filme in einem Projekt sind nur bei einer DVD möglich." & ChrW(13) & ChrW(10) & _
-                        "Bitte legen Sie für den zweiten Film ein neues Projekt an, um" & ChrW(13) & ChrW(10) & "eine gleichzeitige Verarbeitung zu ermöglichen.", "Muxxi", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    MessageBox.Show("Mehrere Filme in einem Projekt sind nur bei einer DVD möglich." & vbCrLf & _
+                        "Bitte legen Sie für den zweiten Film ein neues Projekt an, um" & vbCrLf & "eine gleichzeitige Verarbeitung zu ermöglichen.", "Muxxi", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     ResumeLayout()
                     Exit Sub
                 End If

@@ -340,13 +340,13 @@ Namespace UI
         End Sub
         Public Sub New(ByVal Text As String)
             Me.Text = Text
-            ImageIndex = 6 : SelectedImageIndex = 6
+            ImageIndex = Images.Icon.Input : SelectedImageIndex = Images.Icon.Input
             BackColor = Color.Azure
         End Sub
         Public Sub New(ByVal Movie As Movie)
             Me.Movie = Movie
             Text = Movie.Text
-            ImageIndex = 6 : SelectedImageIndex = 6
+            ImageIndex = Images.Icon.Input : SelectedImageIndex = Images.Icon.Input
             Repaint()
         End Sub
 
@@ -367,7 +367,7 @@ Namespace UI
         End Sub
         Public Sub New(ByVal Video As String)
             Text = Video
-            ImageIndex = 5 : SelectedImageIndex = 5
+            ImageIndex = Images.Icon.Video : SelectedImageIndex = Images.Icon.Video
         End Sub
     End Class
 
@@ -384,7 +384,7 @@ Namespace UI
         Public Sub New(ByVal Audio As Audio)
             Me.Audio = Audio
             Text = Audio.ToString
-            ImageIndex = 4 : SelectedImageIndex = 4
+            ImageIndex = Images.Icon.Audio : SelectedImageIndex = Images.Icon.Audio
         End Sub
     End Class
 End Namespace

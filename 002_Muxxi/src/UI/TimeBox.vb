@@ -37,10 +37,10 @@ Public Class TimeBox
     Private Sub TextBoxes_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Minutes.KeyPress, Seconds.KeyPress, SecondsParts.KeyPress, Hours.KeyPress
         ' Backspace and digits pass through, and every other character is dropped.
         Select Case e.KeyChar
-            Case ChrW(8)
+            Case ControlChars.Back
             ' A separator moves focus to the next field rather than being typed, except in the
             ' last field.
-            Case ChrW(46), ","c, ":"c ' 46=. , 44=, , 58=:
+            Case "."c, ","c, ":"c
                 e.Handled = True
                 If sender Is SecondsParts Then Exit Sub
                 SendKeys.Send("{TAB}")
