@@ -138,13 +138,12 @@ Namespace Data
         Public ReadOnly Property GetMovieSize() As Int16
             Get
                 Dim Audio As Audio
-                Dim Hobbit As Int16, f As Int16
+                Dim Hobbit As Int16
                 ' Each file is rounded to whole MiB by Convert.ToInt16, e.g. 734003200 bytes /
                 ' 1048576 = 700. A total above 32767 MiB throws OverflowException.
                 Hobbit = Convert.ToInt16(New IO.FileInfo(Me.Video.FullPath).Length / (1024 ^ 2))
                 For Each Audio In Audios
-                    f = Convert.ToInt16(New IO.FileInfo(Audio.FullPath).Length / (1024 ^ 2))
-                    Hobbit += f
+                    Hobbit += Convert.ToInt16(New IO.FileInfo(Audio.FullPath).Length / (1024 ^ 2))
                 Next
                 Return Hobbit
             End Get

@@ -695,8 +695,7 @@ Namespace Data
                     Dim CharR As System.Drawing.CharacterRange() = New CharacterRange(0) {}
                     CharR(0) = New CharacterRange(0, Movie.DVDText.Length)
                     SF.SetMeasurableCharacterRanges(CharR)
-                    Dim RgnTmp As Region() = New Region(0) {}
-                    RgnTmp = BackgroundGraphic.MeasureCharacterRanges(Movie.DVDText, New Font(Settings.DVDMenu.FontArtMovie, Settings.DVDMenu.FontSizeMovie, Settings.DVDMenu.FontStyleMovie, GraphicsUnit.Pixel), ActualRect, SF)
+                    Dim RgnTmp As Region() = BackgroundGraphic.MeasureCharacterRanges(Movie.DVDText, New Font(Settings.DVDMenu.FontArtMovie, Settings.DVDMenu.FontSizeMovie, Settings.DVDMenu.FontStyleMovie, GraphicsUnit.Pixel), ActualRect, SF)
                     ActualRect = RgnTmp(0).GetBounds(BackgroundGraphic)
 
                     'Draw Bounds

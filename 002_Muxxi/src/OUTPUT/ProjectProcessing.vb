@@ -153,7 +153,7 @@ Public Class ProjectProcessing
          ' A length is never negative, so the loop ends only through an exception, when ReadLine
          ' returns Nothing at end of stream. The empty Catch then ends the thread quietly. A
          ' handler that fails on a line does not end the reading.
-         Do While Not strLine.Length < 0
+         Do Until strLine Is Nothing
             Try
             Select Case ProcessType
                Case Type.dvdauthor
@@ -202,34 +202,28 @@ Public Class ProjectProcessing
          Resync += 1S
          Dim FehlerZeit As System.TimeSpan = GetTimespan(Mid(strLine, 10, 11))
          If Resync > 1 Then
-            Dim tmp As String = GetTime(Starttime, FehlerZeit)
-            LOG.WriteLine(tmp & " Video Resync", Images.Icon.Error)
+            LOG.WriteLine(GetTime(Starttime, FehlerZeit) & " Video Resync", Images.Icon.Error)
          Else
             Starttime = FehlerZeit
          End If
       ElseIf Time = "video split" Then
          Dim FehlerZeit As System.TimeSpan = GetTimespan(Mid(strLine, 10, 11))
-         Dim tmp As String = GetTime(Starttime, FehlerZeit)
-         LOG.WriteLine(tmp & " Video-Schnittpunkt gefunden, Zeit wird zurückgesetzt!", Images.Icon.Info)
+         LOG.WriteLine(GetTime(Starttime, FehlerZeit) & " Video-Schnittpunkt gefunden, Zeit wird zurückgesetzt!", Images.Icon.Info)
          ' A split restarts the reported times from this point.
          Starttime = FehlerZeit
       ElseIf Time = "audio split" Then
          Dim FehlerZeit As System.TimeSpan = GetTimespan(Mid(strLine, 10, 11))
-         Dim tmp As String = GetTime(Starttime, FehlerZeit)
-         LOG.WriteLine(tmp & " Audio-Schnittpunkt gefunden, Zeit wird zurückgesetzt!", Images.Icon.Info)
+         LOG.WriteLine(GetTime(Starttime, FehlerZeit) & " Audio-Schnittpunkt gefunden, Zeit wird zurückgesetzt!", Images.Icon.Info)
          Starttime = FehlerZeit
       ElseIf Time = "corrupt audio frame(s)" Then
          Dim FehlerZeit As System.TimeSpan = GetTimespan(Mid(strLine, 10, 11))
-         Dim tmp As String = GetTime(Starttime, FehlerZeit)
-         LOG.WriteLine(tmp & " Fehlerhafte Audio Frames", Images.Icon.Error)
+         LOG.WriteLine(GetTime(Starttime, FehlerZeit) & " Fehlerhafte Audio Frames", Images.Icon.Error)
       ElseIf Time.StartsWith("AC3 PES: sync block too long") Then
          Dim FehlerZeit As System.TimeSpan = GetTimespan(Mid(strLine, 10, 11))
-         Dim tmp As String = GetTime(Starttime, FehlerZeit)
-         LOG.WriteLine(tmp & " AC3 Sync Block zu lang", Images.Icon.Error)
+         LOG.WriteLine(GetTime(Starttime, FehlerZeit) & " AC3 Sync Block zu lang", Images.Icon.Error)
       ElseIf Time.StartsWith("MP2 PES: sync block too long") Then
          Dim FehlerZeit As System.TimeSpan = GetTimespan(Mid(strLine, 10, 11))
-         Dim tmp As String = GetTime(Starttime, FehlerZeit)
-         LOG.WriteLine(tmp & " MP2 Sync Block zu lang", Images.Icon.Error)
+         LOG.WriteLine(GetTime(Starttime, FehlerZeit) & " MP2 Sync Block zu lang", Images.Icon.Error)
       ElseIf Command.StartsWith("AC3 PES: sync block too long") Then
          LOG.WriteLine("AC3 Sync Block zu lang", Images.Icon.Error)
       ElseIf Command.StartsWith("MP2 PES: sync block too long") Then
@@ -242,16 +236,14 @@ Public Class ProjectProcessing
    ''' wrap past midnight, e.g. 23:59:50 to 00:00:10 gives 00:00:20,00. Whole days are not shown.
    ''' </summary>
    Private Shared Function GetTime(ByVal StartTime As System.TimeSpan, ByVal EndTime As System.TimeSpan) As String
-      Dim temp As String = String.Empty
       If System.TimeSpan.Compare(StartTime, EndTime) = 1 Then
          EndTime = EndTime.Add(System.TimeSpan.FromDays(1))
       End If
       Dim Result As System.TimeSpan = EndTime.Subtract(StartTime)
-      temp = Format(Result.Hours, "00") & ":" & _
+      Return Format(Result.Hours, "00") & ":" & _
              Format(Result.Minutes, "00") & ":" & _
              Format(Result.Seconds, "00") & "," & _
              Format(Result.Milliseconds \ 10, "00")
-      Return temp
    End Function
 
    ''' <summary>
@@ -259,7 +251,7 @@ Public Class ProjectProcessing
    ''' "d.hh" prefix, e.g. "25:10:03" becomes "01.01:10:03".
    ''' </summary>
    Private Shared Function GetTimespan(ByVal Time As String) As System.TimeSpan
-      Dim STime() As String = {"", "", ""}
+      Dim STime() As String
       Dim Hours As Short
       Dim Minutes As Short
       Try

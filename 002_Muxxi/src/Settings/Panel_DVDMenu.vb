@@ -495,12 +495,10 @@ Public Class Panel_DVDMenu
 
             ' Measures where the text actually landed, which depends on the alignment. ufy takes
             ' its left edge, and the highlight bar below starts there with the text's width.
-            Dim w_rectRange(0) As CharacterRange
-            w_rectRange(0) = New CharacterRange(0, Movie.DVDText.Length)
-            Dim rectRanges As CharacterRange() = w_rectRange
+            Dim rectRanges(0) As CharacterRange
+            rectRanges(0) = New CharacterRange(0, Movie.DVDText.Length)
             strFMT.SetMeasurableCharacterRanges(rectRanges)
-            Dim rectRegions(0) As Region
-            rectRegions = grfxDVD.MeasureCharacterRanges(Movie.DVDText, New Font(FontArtMovie, FontSizeMovie, FontStyleMovie, GraphicsUnit.Pixel), TextArea, strFMT)
+            Dim rectRegions As Region() = grfxDVD.MeasureCharacterRanges(Movie.DVDText, New Font(FontArtMovie, FontSizeMovie, FontStyleMovie, GraphicsUnit.Pixel), TextArea, strFMT)
             TextArea = rectRegions(0).GetBounds(grfxDVD)
             ufy = CType(TextArea.Left, Int16)
             ' With the "Text" layout, entries are spaced by MovieDistance only. Other layouts draw
@@ -527,7 +525,7 @@ Public Class Panel_DVDMenu
             ' Stops once a next entry would reach past 570 (576 minus a 6 px margin). The
             ' preview window is then not shown at all.
             If y + TextSize.Height > (576 - 6) AndAlso Movie IsNot SelectedProject.Movies(SelectedProject.Movies.Count - 1) Then
-                MsgBox("DVD-Menü kann wegen der Filmanzahl nicht erstellt werden!" & vbCrLf & vbCrLf & "Versuch mal eine kleinere Schrift.", MsgBoxStyle.OKOnly & MsgBoxStyle.Information, "DVD-Menüvorschau")
+                MsgBox("DVD-Menü kann wegen der Filmanzahl nicht erstellt werden!" & vbCrLf & vbCrLf & "Versuch mal eine kleinere Schrift.", MsgBoxStyle.OKOnly Or MsgBoxStyle.Information, "DVD-Menüvorschau")
                 bmpBackground.Dispose() : ShowDVDMenu.Dispose()
                 Exit Sub
             End If

@@ -11,12 +11,8 @@ Public Class TimeBox
             Return GetText()
         End Get
         Set(ByVal value As String)
-            Dim timeParts() As String = New String(2) {}
-            Dim secondsPieces() As String = New String(1) {}
-
-            ' Split returns new arrays, so the sizes allocated above are not kept.
-            timeParts = value.Split(CChar(":"))
-            secondsPieces = timeParts(2).Split(CType(".", Char))
+            Dim timeParts() As String = value.Split(":"c)
+            Dim secondsPieces() As String = timeParts(2).Split("."c)
 
             Hours.Text = Format(Val(timeParts(0)), "00")
             Minutes.Text = Format(Val(timeParts(1)), "00")
