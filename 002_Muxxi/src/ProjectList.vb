@@ -373,7 +373,7 @@ Public Class ProjectList
                 Project.SetBounds(0, 0, 0, False)
             Else
                 Project.SetBounds(i, Me.Width, Me.ItemHeight, False)
-                Me.DrawProject2(g, Project)
+                Me.DrawProjectRow(g, Project)
                 ' Each row advances ItemHeight + 1; after the loop TotalHeight becomes that sum
                 ' plus one, e.g. three unselected rows of 16 give 3 × 17 + 1 = 52.
                 i = i + (Me.ItemHeight + 1)
@@ -386,10 +386,10 @@ Public Class ProjectList
     End Sub
 
     ' Draw MovieProject
-    Private Sub DrawProject2(ByVal g As Graphics, ByVal Project As Data.Project)
-        Dim sf2 As New StringFormat
-        sf2.FormatFlags = StringFormatFlags.NoWrap
-        sf2.Trimming = StringTrimming.EllipsisCharacter
+    Private Sub DrawProjectRow(ByVal g As Graphics, ByVal Project As Data.Project)
+        Dim sf As New StringFormat
+        sf.FormatFlags = StringFormatFlags.NoWrap
+        sf.Trimming = StringTrimming.EllipsisCharacter
 
         ' The fill and border use a rectangle one pixel in from the row's left and three pixels
         ' narrower; with Width 200 it spans x 1 to 198.
@@ -398,7 +398,7 @@ Public Class ProjectList
         g.FillRectangle(buffer, rect)
 
 
-        g.DrawString(Project.Text, Font, New SolidBrush(ProjectForeColor), 0, Project.Bounds.Y + 2, sf2)
+        g.DrawString(Project.Text, Font, New SolidBrush(ProjectForeColor), 0, Project.Bounds.Y + 2, sf)
         ' Type and movie count sit at fixed offsets from the right edge, e.g. x 100 and x 125 in a
         ' 200-pixel-wide control.
         g.DrawString(Project.Type.ToString(), Font, New SolidBrush(ProjectForeColor), Project.Bounds.Width - 100, Project.Bounds.Y + 1)

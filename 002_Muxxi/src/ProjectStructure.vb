@@ -456,7 +456,7 @@ Public Class ProjectStructure
       If Not proj Is SelectedProject Then
         ' List rows always pass False as the scroll flag, unlike structure rows.
         proj.SetBounds(y, Me.Width, ItemHeight, False)
-        DrawProject2(g, proj)
+        DrawProjectRow(g, proj)
         y += ItemHeight + 1
       End If
     Next
@@ -464,7 +464,7 @@ Public Class ProjectStructure
     TotalList = y - (r.Y - ListScroll.Value)
   End Sub
 
-  Private Sub DrawProject2(ByVal g As Graphics, ByVal Project As Project)
+  Private Sub DrawProjectRow(ByVal g As Graphics, ByVal Project As Project)
     Dim sTitel As New StringFormat
     sTitel.FormatFlags = StringFormatFlags.NoWrap
     sTitel.Trimming = StringTrimming.EllipsisCharacter

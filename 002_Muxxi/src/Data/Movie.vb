@@ -138,14 +138,14 @@ Namespace Data
         Public ReadOnly Property GetMovieSize() As Int16
             Get
                 Dim Audio As Audio
-                Dim Hobbit As Int16
+                Dim MovieSize As Int16
                 ' Each file is rounded to whole MiB by Convert.ToInt16, e.g. 734003200 bytes /
                 ' 1048576 = 700. A total above 32767 MiB throws OverflowException.
-                Hobbit = Convert.ToInt16(New IO.FileInfo(Me.Video.FullPath).Length / (1024 ^ 2))
+                MovieSize = Convert.ToInt16(New IO.FileInfo(Me.Video.FullPath).Length / (1024 ^ 2))
                 For Each Audio In Audios
-                    Hobbit += Convert.ToInt16(New IO.FileInfo(Audio.FullPath).Length / (1024 ^ 2))
+                    MovieSize += Convert.ToInt16(New IO.FileInfo(Audio.FullPath).Length / (1024 ^ 2))
                 Next
-                Return Hobbit
+                Return MovieSize
             End Get
         End Property
 #End Region
@@ -202,8 +202,8 @@ Namespace Data
                                 ' to the Catch, and any bits already added to Flag are kept.
                                 If Convert.ToInt16(Mid(sL, 20)) <> 0 Then
                                     ' Only the last hex digit of the value picks the audio kind.
-                                    Dim Hobit As String = Right(Hex(Mid(sL, 20)), 1)
-                                    Select Case Hobit
+                                    Dim AudioType As String = Right(Hex(Mid(sL, 20)), 1)
+                                    Select Case AudioType
                                         Case 0
                                             OUTPUT.LOG.WriteLine("Standard MP2-Audio wurde aufgenommen", Images.Icon.Audio)
                                             Flag += Settings.Automatical.Recorded.Standard

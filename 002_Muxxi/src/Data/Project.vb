@@ -426,10 +426,10 @@ Namespace Data
 
             Dim AdditionalFilename As String
             AudioFolder = New DirectoryInfo(outputpfad)
-            Dim Files2() As String = Functions.GetFiles(AudioFolder, String.Format("{0}??.mpv", Movie.Text))
+            Dim VideoFiles() As String = Functions.GetFiles(AudioFolder, String.Format("{0}??.mpv", Movie.Text))
             Dim LongestFile As String = ""
             Dim LongestFileSize As Long
-            For Each File As String In Files2
+            For Each File As String In VideoFiles
                 ' With split output there can be several parts, and the largest one becomes the
                 ' video. If no .mpv was produced, LongestFile stays empty, File.Exists returns
                 ' False and the run ends with an error.
@@ -463,12 +463,12 @@ Namespace Data
             ' "Film03.ac3".
             AdditionalFilename = Left(Movie.Video.FileName, Movie.Video.FileName.Length - 6)
 
-            Dim Files3() As String = Functions.GetFiles(AudioFolder, AdditionalFilename & "??.ac3;" & AdditionalFilename & "??.mp2")
-            Dim iai As Long 'InputAudioINt
-            For Each File As String In Files3
+            Dim AudioFiles() As String = Functions.GetFiles(AudioFolder, AdditionalFilename & "??.ac3;" & AdditionalFilename & "??.mp2")
+            Dim InputAudioSize As Long
+            For Each File As String In AudioFiles
                 ' Dividing by vfac estimates the size of the PES input this audio came from.
                 ' Example: a 90 MB .ac3 with vfac 0.9 gives 100 MB.
-                iai = New FileInfo(File).Length / vfac 'InputAudioINt
+                InputAudioSize = New FileInfo(File).Length / vfac
                 'Ersetzen
                 For Each Audio As Audio In Movie.Audios
                     If Path.GetExtension(Audio.FullPath) = ".apes" Then
@@ -477,7 +477,7 @@ Namespace Data
                         ' 85 % and 105 % of its size. Example: for a 100 MB .apes, the estimate
                         ' must be over 85 MB and under 105 MB. The first match wins. The new path
                         ' no longer ends in .apes, so each entry is replaced at most once.
-                        If FileSize * 0.85 < iai And FileSize * 1.05 > iai Then
+                        If FileSize * 0.85 < InputAudioSize And FileSize * 1.05 > InputAudioSize Then
                             Audio.FullPath = File
                             Exit For
                         End If

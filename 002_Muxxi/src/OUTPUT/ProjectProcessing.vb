@@ -189,14 +189,14 @@ Public Class ProjectProcessing
 #Region " udrec methoden "
    Private Shared Sub Udrec(ByVal strLine As String)
       Dim Command As String
-      Dim Time As String
+      Dim Message As String
       Out.WriteLine(strLine)
       ' Mid is 1-based. In a timestamped line the 11 timestamp characters sit at positions 10 to
       ' 20 and the message starts at 23. An untimed line has its message from 10. Past the end,
       ' Mid returns an empty string, so short lines match nothing.
       Command = Mid(strLine, 10)
-      Time = Mid(strLine, 23)
-      If Time = "video resync" Then
+      Message = Mid(strLine, 23)
+      If Message = "video resync" Then
          ' The first resync only sets the reference time, and later ones are reported relative to
          ' it.
          Resync += 1S
@@ -206,22 +206,22 @@ Public Class ProjectProcessing
          Else
             Starttime = FehlerZeit
          End If
-      ElseIf Time = "video split" Then
+      ElseIf Message = "video split" Then
          Dim FehlerZeit As System.TimeSpan = GetTimespan(Mid(strLine, 10, 11))
          LOG.WriteLine(GetTime(Starttime, FehlerZeit) & " Video-Schnittpunkt gefunden, Zeit wird zurückgesetzt!", Images.Icon.Info)
          ' A split restarts the reported times from this point.
          Starttime = FehlerZeit
-      ElseIf Time = "audio split" Then
+      ElseIf Message = "audio split" Then
          Dim FehlerZeit As System.TimeSpan = GetTimespan(Mid(strLine, 10, 11))
          LOG.WriteLine(GetTime(Starttime, FehlerZeit) & " Audio-Schnittpunkt gefunden, Zeit wird zurückgesetzt!", Images.Icon.Info)
          Starttime = FehlerZeit
-      ElseIf Time = "corrupt audio frame(s)" Then
+      ElseIf Message = "corrupt audio frame(s)" Then
          Dim FehlerZeit As System.TimeSpan = GetTimespan(Mid(strLine, 10, 11))
          LOG.WriteLine(GetTime(Starttime, FehlerZeit) & " Fehlerhafte Audio Frames", Images.Icon.Error)
-      ElseIf Time.StartsWith("AC3 PES: sync block too long") Then
+      ElseIf Message.StartsWith("AC3 PES: sync block too long") Then
          Dim FehlerZeit As System.TimeSpan = GetTimespan(Mid(strLine, 10, 11))
          LOG.WriteLine(GetTime(Starttime, FehlerZeit) & " AC3 Sync Block zu lang", Images.Icon.Error)
-      ElseIf Time.StartsWith("MP2 PES: sync block too long") Then
+      ElseIf Message.StartsWith("MP2 PES: sync block too long") Then
          Dim FehlerZeit As System.TimeSpan = GetTimespan(Mid(strLine, 10, 11))
          LOG.WriteLine(GetTime(Starttime, FehlerZeit) & " MP2 Sync Block zu lang", Images.Icon.Error)
       ElseIf Command.StartsWith("AC3 PES: sync block too long") Then
@@ -252,15 +252,15 @@ Public Class ProjectProcessing
    ''' </summary>
    Private Shared Function GetTimespan(ByVal Time As String) As System.TimeSpan
       Dim STime() As String
+      Dim Days As Short
       Dim Hours As Short
-      Dim Minutes As Short
       Try
          GetTimespan = System.TimeSpan.Parse(Time)
       Catch
          STime = Time.Split(":"c)
-         Hours = STime(0) \ 24
-         Minutes = STime(0) Mod 24
-         Time = String.Format("{0:d2}.{1:d2}:{2}:{3}", Hours, Minutes, STime(1), STime(2))
+         Days = STime(0) \ 24
+         Hours = STime(0) Mod 24
+         Time = String.Format("{0:d2}.{1:d2}:{2}:{3}", Days, Hours, STime(1), STime(2))
          GetTimespan = System.TimeSpan.Parse(Time)
       End Try
 

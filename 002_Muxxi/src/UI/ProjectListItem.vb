@@ -94,11 +94,11 @@ Public Class ProjectListItem
             ' pixel past the given size.
             e.Graphics.DrawRectangle(New Pen(SystemColors.InactiveCaption), New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
         End If
-        Dim sf2 As New StringFormat
-        sf2.FormatFlags = StringFormatFlags.NoWrap
-        sf2.Trimming = StringTrimming.EllipsisCharacter
+        Dim sf As New StringFormat
+        sf.FormatFlags = StringFormatFlags.NoWrap
+        sf.Trimming = StringTrimming.EllipsisCharacter
 
-        e.Graphics.DrawString(Project.Text, Font, New SolidBrush(ForeColor), New RectangleF(5, 0, 150, 20), sf2)
+        e.Graphics.DrawString(Project.Text, Font, New SolidBrush(ForeColor), New RectangleF(5, 0, 150, 20), sf)
         e.Graphics.DrawString(Project.Type.ToString, Font, New SolidBrush(ForeColor), 160, 0)
         e.Graphics.DrawString(Me.GetMoviesCount, Font, New SolidBrush(ForeColor), 190, 0)
 
