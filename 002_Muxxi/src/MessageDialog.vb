@@ -72,18 +72,17 @@ Partial Public Class MessageDialog
         ''' </summary>
         Public Sub PaintDialog(ByVal Message As String, ByVal Caption As String, ByVal MessageButtons As MessageButtonEnum, _
                             ByVal MessageIcon As MessageIconEnum, ByVal SameAnswer As Boolean)
-            Dim IsAutoSize As Boolean = True
 
             ' The box starts unchecked, so ShowAgain is True only if the user ticks it.
             cbxSameAnswer.Checked = False
             Me.Message = Message
             Me.Caption = Caption
-            Dim Events As New System.Windows.Forms.PaintEventArgs(Me.CreateGraphics, Me.DisplayRectangle)
+            Dim Graphics As System.Drawing.Graphics = Me.CreateGraphics
             Dim Size As System.Drawing.SizeF
             Dim Height, Width As Short
 
-            Size = Events.Graphics.MeasureString(Message, lblText.Font)
-            Events.Graphics.Dispose()
+            Size = Graphics.MeasureString(Message, lblText.Font)
+            Graphics.Dispose()
             lblText.Size = New Drawing.Size(Size.Width + 1, Size.Height + 1)
 
             ' The width adds a 16 px margin on each side, and the height leaves room for the

@@ -409,7 +409,7 @@ Public Class ProjectList
 
 
     Private Sub SetupScrolls(ByVal r As Rectangle, ByVal TotalHeight As Integer)
-        Dim flag As Boolean = Me.VScroll.Visible
+        Dim blnBefore As Boolean = Me.VScroll.Visible
         ' Example with TotalHeight 300 and client height 100: Maximum 298, LargeChange 100, and
         ' Value is clamped to at most 200 so the last row can't scroll above the bottom.
         If (TotalHeight > r.Height) Then
@@ -429,7 +429,7 @@ Public Class ProjectList
         End If
         ' Repainting only on a visibility change keeps paint from invalidating itself on every
         ' pass.
-        If (flag <> Me.VScroll.Visible) Then
+        If (blnBefore <> Me.VScroll.Visible) Then
             Me.Invalidate()
         End If
     End Sub
@@ -469,24 +469,17 @@ Public Class ProjectList
     Protected Overrides Sub OnMouseWheel(ByVal e As System.Windows.Forms.MouseEventArgs)
         MyBase.OnMouseWheel(e)
         If Me.VScroll.Visible Then
-            Dim flag As Boolean
             ' At either end the wheel input is ignored. One notch is usually a Delta of 120, and a
             ' positive Delta scrolls up.
             If (Me.VScroll.Value = Me.VScroll.Minimum AndAlso e.Delta > 0) OrElse (Me.VScroll.Value = Me.VScroll.Maximum AndAlso e.Delta < 0) Then
-                flag = True
-            Else
-                flag = False
-            End If
-            If flag Then
                 Return
             Else
-                Console.WriteLine("Min: {0}  Max: {1}  Val: {2}  Del: {3}", New Object() {Me.VScroll.Minimum, Me.VScroll.Maximum, Me.VScroll.Value, e.Delta})
+                Console.WriteLine("Min: {0}  Max: {1}  Val: {2}  Del: {3}", Me.VScroll.Minimum, Me.VScroll.Maximum, Me.VScroll.Value, e.Delta)
                 ' Windows muss mehr dafür tun
-                If ((Me.VScroll.Value + -e.Delta) <= (Me.VScroll.Maximum - Me.VScroll.LargeChange)) AndAlso ((Me.VScroll.Value + -e.Delta) >= Me.VScroll.Minimum) Then
-                    Dim scrollBar As VScrollBar = Me.VScroll
-                    scrollBar.Value += -e.Delta
+                If ((Me.VScroll.Value - e.Delta) <= (Me.VScroll.Maximum - Me.VScroll.LargeChange)) AndAlso ((Me.VScroll.Value - e.Delta) >= Me.VScroll.Minimum) Then
+                    Me.VScroll.Value -= e.Delta
                     Me.Invalidate()
-                ElseIf (-e.Delta < 0) Then
+                ElseIf (e.Delta > 0) Then
                     Me.VScroll.Value = Me.VScroll.Minimum
                     Me.Invalidate()
                 Else

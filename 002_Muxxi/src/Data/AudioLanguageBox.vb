@@ -170,7 +170,7 @@ Public Class LanguageList
     Public Shared ReadOnly Property Items(ByVal Index As Short) As Language
         Get
             ' Out of range indexes throw ArgumentOutOfRangeException from the ArrayList.
-            Return m_items.Item(CInt(Index))
+            Return m_items.Item(Index)
         End Get
     End Property
 

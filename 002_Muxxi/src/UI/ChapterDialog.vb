@@ -78,13 +78,11 @@ Namespace UI
                     With ds
                         .Filter = "Textdatei (*.txt)|*.txt|Alle Dateien (*.*)|*.*"
                         .FilterIndex = 0
-                        With ds
-                            .Title = "Kapitelliste öffnen"
-                            .RestoreDirectory = True
-                            .AddExtension = True
-                            .CheckFileExists = True
-                            .FileName = "Kapitelliste.txt"
-                        End With
+                        .Title = "Kapitelliste öffnen"
+                        .RestoreDirectory = True
+                        .AddExtension = True
+                        .CheckFileExists = True
+                        .FileName = "Kapitelliste.txt"
                         If .ShowDialog() = DialogResult.OK Then
 
                             Dim sr As System.IO.StreamReader
@@ -116,13 +114,11 @@ Namespace UI
                     With ds
                         .Filter = "Textdatei (*.txt)|*.txt|Alle Dateien (*.*)|*.*"
                         .FilterIndex = 0
-                        With ds
-                            .Title = "Kapitelliste speichern"
-                            .RestoreDirectory = True
-                            .AddExtension = True
-                            .CheckFileExists = False
-                            .FileName = "Kapitelliste.txt"
-                        End With
+                        .Title = "Kapitelliste speichern"
+                        .RestoreDirectory = True
+                        .AddExtension = True
+                        .CheckFileExists = False
+                        .FileName = "Kapitelliste.txt"
 
                         If .ShowDialog() = DialogResult.OK Then
 

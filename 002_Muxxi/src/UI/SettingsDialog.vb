@@ -18,7 +18,7 @@ Partial Public Class SettingsDialog
         DVD = New Settings.Panel_DVD()
         DVDMenu = New Settings.Panel_DVDMenu(SelectedProject)
         Udrec = New Settings.Panel_Udrec()
-        Automatical = New Settings.Panel_AUtomatical()
+        Automatical = New Settings.Panel_Automatical()
         LOG = New Settings.Panel_LOG()
         Files = New Settings.Panel_Files()
 
