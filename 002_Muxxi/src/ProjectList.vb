@@ -355,9 +355,9 @@ Public Class ProjectList
     End Sub
 
     Private Sub DrawBackground(ByVal g As Graphics, ByVal r As Rectangle)
-        Dim buffer As LinearGradientBrush = New LinearGradientBrush(Me.ClientRectangle, Me.BackColor, Me.FadeColor, LinearGradientMode.ForwardDiagonal)
-        g.FillRectangle(buffer, Me.ClientRectangle)
-        buffer.Dispose()
+        Dim brush As New LinearGradientBrush(Me.ClientRectangle, Me.BackColor, Me.FadeColor, LinearGradientMode.ForwardDiagonal)
+        g.FillRectangle(brush, Me.ClientRectangle)
+        brush.Dispose()
     End Sub
 
     Private Sub DrawItems(ByVal g As Graphics, ByVal r As Rectangle)
@@ -394,8 +394,8 @@ Public Class ProjectList
         ' The fill and border use a rectangle one pixel in from the row's left and three pixels
         ' narrower; with Width 200 it spans x 1 to 198.
         Dim rect As Rectangle = New Rectangle(Project.Bounds.X + 1, Project.Bounds.Y, Project.Bounds.Width - 3, Project.Bounds.Height)
-        Dim buffer As LinearGradientBrush = New LinearGradientBrush(rect, Me.ProjectFadeColor, Me.ProjectBackColor, LinearGradientMode.Vertical)
-        g.FillRectangle(buffer, rect)
+        Dim brush As New LinearGradientBrush(rect, Me.ProjectFadeColor, Me.ProjectBackColor, LinearGradientMode.Vertical)
+        g.FillRectangle(brush, rect)
 
 
         g.DrawString(Project.Text, Font, New SolidBrush(ProjectForeColor), 0, Project.Bounds.Y + 2, sf)

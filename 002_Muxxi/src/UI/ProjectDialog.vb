@@ -23,7 +23,7 @@ Public Class ProjectDialog
     ''' Pending batch projects are moved into the dialog. The file is then rewritten as an empty
     ''' list, so the queue is only written back when Start is pressed.
     ''' </summary>
-    Private Sub StreamSelectionDialog_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ProjectDialog_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim BatchFile As ArrayList
         SuspendLayout()
         If File.Exists(Settings.Programm.XMLBatchFile) Then
@@ -81,11 +81,9 @@ Public Class ProjectDialog
     ''' </summary>
     Private Sub EnableOutputType()
         If StreamTree.Count > 1 Then
-            If StreamTree.Count > 1 Then
-                optES.Enabled = False
-                optMPG.Enabled = False
-                optVOB.Enabled = False
-            End If
+            optES.Enabled = False
+            optMPG.Enabled = False
+            optVOB.Enabled = False
         Else
             Select Case SelectedStream.InputType
                 Case InputType.ES
@@ -275,7 +273,7 @@ Public Class ProjectDialog
         SettingsDialog.ShowDialog()
     End Sub
     Private Sub mniOpenProject_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mniOpenProject.Click
-        Dim Project As ArrayList
+        Dim Projects As ArrayList
         Dim dlgOpen As New OpenFileDialog
         dlgOpen.Filter = "Muxxi Projekt (*.mpf)|*.mpf|Alle Dateien (*.*)|*.*"
         dlgOpen.Multiselect = False
@@ -287,13 +285,13 @@ Public Class ProjectDialog
             .FileName = String.Empty
         End With
         If dlgOpen.ShowDialog = DialogResult.OK Then
-            Project = XMLBatchFile.Load(dlgOpen.FileName)
+            Projects = XMLBatchFile.Load(dlgOpen.FileName)
             ' An empty file keeps the current list and adds one fresh project. Any other file
             ' replaces the whole list.
-            If Project.Count = 0 Then
+            If Projects.Count = 0 Then
                 ProjectList.Add()
             Else
-                ProjectList.Items = Project
+                ProjectList.Items = Projects
             End If
         End If
     End Sub
@@ -400,27 +398,25 @@ Public Class ProjectDialog
             Dim Files() As String = DirectCast(e.Data.GetData(DataFormats.FileDrop), String())
             Dim OnlyVideo As Boolean = False
             If e.KeyState = 4 OrElse e.KeyState = 12 Then OnlyVideo = True
-            If e.Data.GetDataPresent(DataFormats.FileDrop) Then
-                ' A drop holding at most one stream folder, or only loose files, is added without
-                ' asking. For several folders, CTRL (8 or 12) puts everything into one project,
-                ' none or SHIFT (0 or 4) makes one project per folder, and any other keys cancel
-                ' the drop.
-                Select Case CountFolders(Files)
-                    Case 0, 1
-                        DropFiles(Files, True, OnlyVideo)
-                    Case Else
-                        Dim Result As MessageResultEnum
-                        Select Case e.KeyState
-                            Case 8, 12
-                                Result = MessageResultEnum.One
-                            Case 0, 4
-                                Result = MessageResultEnum.Many
-                            Case Else
-                                Exit Sub
-                        End Select
-                        ProcessDrop(Files, Result, OnlyVideo)
-                End Select
-            End If
+            ' A drop holding at most one stream folder, or only loose files, is added without
+            ' asking. For several folders, CTRL (8 or 12) puts everything into one project,
+            ' none or SHIFT (0 or 4) makes one project per folder, and any other keys cancel
+            ' the drop.
+            Select Case CountFolders(Files)
+                Case 0, 1
+                    DropFiles(Files, True, OnlyVideo)
+                Case Else
+                    Dim Result As MessageResultEnum
+                    Select Case e.KeyState
+                        Case 8, 12
+                            Result = MessageResultEnum.One
+                        Case 0, 4
+                            Result = MessageResultEnum.Many
+                        Case Else
+                            Exit Sub
+                    End Select
+                    ProcessDrop(Files, Result, OnlyVideo)
+            End Select
         ElseIf e.Data.GetDataPresent(GetType(Movie)) Then
             Dim Movie As Movie = DirectCast(e.Data.GetData(GetType(Movie)), Movie)
             ' The movie must be removed while its source project is still selected, before the
