@@ -69,10 +69,9 @@ Namespace OUTPUT
         ''' including the terminator, so longer stored values come back cut to 254.
         ''' </summary>
         Public Function Read(ByVal Section As String, ByVal Key As String, ByVal DefValue As String) As String
-            Dim lngStringLength As Integer
             Dim objStringBuilder As New StringBuilder(255)
 
-            lngStringLength = GetPrivateProfileString(Section, Key, DefValue, objStringBuilder, 255, _FileName)
+            GetPrivateProfileString(Section, Key, DefValue, objStringBuilder, 255, _FileName)
             Read = objStringBuilder.ToString
         End Function
 

@@ -32,7 +32,7 @@ Public Class INI
    ''' </summary>
    Public Shared Function Read(ByVal Section As String, ByVal Key As String, ByVal DefValue As String) As String
       Dim TempString As New System.Text.StringBuilder(255)
-      Dim i As Int32 = GetPrivateProfileString(Section, Key, DefValue, TempString, 255, FileName)
+      GetPrivateProfileString(Section, Key, DefValue, TempString, 255, FileName)
       Read = TempString.ToString
    End Function
 End Class

@@ -9,8 +9,8 @@ Public Class Panel_DVD : Inherits UserControl
         InitializeComponent()
 
         ' The buttons exist only after InitializeComponent, so their images are set afterwards.
-        Me.btnLang.SetImage(CType(Images.Item(Images.Icon.Language), Bitmap), UI.ImageButton.Alignment.Center)
-        Me.btnOrgLang.SetImage(CType(Images.Item(Images.Icon.Language), Bitmap), UI.ImageButton.Alignment.Center)
+        Me.btnLang.SetImage(Images.Item(Images.Icon.Language), UI.ImageButton.Alignment.Center)
+        Me.btnOrgLang.SetImage(Images.Item(Images.Icon.Language), UI.ImageButton.Alignment.Center)
     End Sub
 
     Private m_standardlanguage, m_originallanguage As Data.Language
@@ -39,8 +39,8 @@ Public Class Panel_DVD : Inherits UserControl
             ' because it allows any number of digits, as 32767.
             Return CShort(Math.Min(Val(Me.txtFilmLength.Text), Short.MaxValue))
         End Get
-        Set(ByVal a_length As Short)
-            Me.txtFilmLength.Text = CStr(a_length)
+        Set(ByVal value As Short)
+            Me.txtFilmLength.Text = CStr(value)
         End Set
     End Property
 
@@ -58,8 +58,8 @@ Public Class Panel_DVD : Inherits UserControl
         Get
             Return Me.cbxKeepDVDStructure.Checked
         End Get
-        Set(ByVal b_value As Boolean)
-            Me.cbxKeepDVDStructure.Checked = b_value
+        Set(ByVal value As Boolean)
+            Me.cbxKeepDVDStructure.Checked = value
         End Set
     End Property
 

@@ -8,7 +8,7 @@ Partial Public Class Panel_Output
         InitializeComponent()
 
         'Fügen Sie Initialisierungen nach dem InitializeComponent()-Aufruf hinzu.
-        Me.btnFolder.SetImage(CType(Images.Item(Images.Icon.Folder), System.Drawing.Bitmap), Muxxi.UI.ImageButton.Alignment.Center)
+        Me.btnFolder.SetImage(Images.Item(Images.Icon.Folder), Muxxi.UI.ImageButton.Alignment.Center)
 
     End Sub
 

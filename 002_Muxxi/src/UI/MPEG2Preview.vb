@@ -25,12 +25,12 @@ Public Class MPEG2Preview
     End Sub
 
     Private Sub Command_GoTo_Click(ByVal sender As Object, ByVal eventArgs As EventArgs)
-        Dim NewLong As Long
+        Dim Position As Long
         Dim Answer As String = InputBox("New fileposition (in bytes!)?", "Set Filepointer to new position", 0)
         ' Cancel or an empty answer leaves the position as it is.
         If Not IsNumeric(Answer) Then Exit Sub
-        NewLong = Answer
-        Me.MPEG2Decoder.GoToPosition(NewLong)
+        Position = Answer
+        Me.MPEG2Decoder.GoToPosition(Position)
         Me.MPEG2Decoder.DecodeFrame()
     End Sub
 
@@ -61,7 +61,7 @@ Public Class MPEG2Preview
         End If
     End Sub
 
-    Private Sub TrackBar1_Scroll(ByVal sender As Object, ByVal e As EventArgs) Handles VideoPosition.Scroll
+    Private Sub VideoPosition_Scroll(ByVal sender As Object, ByVal e As EventArgs) Handles VideoPosition.Scroll
         ' Maps the 0 to 10000 slider to a byte offset: Value 2500 in a 2,000,000-byte file seeks
         ' to 500,000.
         Me.MPEG2Decoder.GoToPosition(Me.MPEG2Decoder.FileSize * (Me.VideoPosition.Value / 10000))
