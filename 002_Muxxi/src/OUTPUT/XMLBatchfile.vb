@@ -98,13 +98,13 @@ Public Class XMLBatchFile
    ''' <summary>
    ''' A missing file gives an empty list, and a malformed file throws from Reader.Load.
    ''' </summary>
-   Public Shared Function Load(ByVal XMLFIle As String) As ArrayList
-      If Not IO.File.Exists(XMLFIle) Then Return New ArrayList()
+   Public Shared Function Load(ByVal XMLFile As String) As ArrayList
+      If Not IO.File.Exists(XMLFile) Then Return New ArrayList()
 
       Dim Reader As New Xml.XmlDocument
       Load = New ArrayList
 
-      Reader.Load(XMLFIle)
+      Reader.Load(XMLFile)
       Dim Projects As Xml.XmlNode = Reader.DocumentElement().Item("Projects")
       Dim CurProject As Xml.XmlNode
       Dim CurMovies As Xml.XmlNode

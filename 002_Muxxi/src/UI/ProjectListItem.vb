@@ -11,7 +11,7 @@ Public Class ProjectListItem
     Inherits Control
 
     Private WithEvents _project As Data.Project
-    Private ShowBoarder As Boolean = False
+    Private ShowBorder As Boolean = False
 
     Public Sub New(ByVal Project As Data.Project)
         Me._project = Project
@@ -79,17 +79,17 @@ Public Class ProjectListItem
             Select Case Value
                 Case True
                     Me.BackColor = SystemColors.InactiveBorder
-                    Me.ShowBoarder = True
+                    Me.ShowBorder = True
                 Case False
                     Me.BackColor = Color.White
-                    Me.ShowBoarder = False
+                    Me.ShowBorder = False
             End Select
         End Set
     End Property
 
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         e.Graphics.FillRectangle(New SolidBrush(Me.BackColor), Me.ClientRectangle)
-        If ShowBoarder Then
+        If ShowBorder Then
             ' Width − 1 and Height − 1 because DrawRectangle draws the right and bottom edges one
             ' pixel past the given size.
             e.Graphics.DrawRectangle(New Pen(SystemColors.InactiveCaption), New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
