@@ -72,7 +72,6 @@ Partial Public Class MessageDialog
         ''' </summary>
         Public Sub PaintDialog(ByVal Message As String, ByVal Caption As String, ByVal MessageButtons As MessageButtonEnum, _
                             ByVal MessageIcon As MessageIconEnum, ByVal SameAnswer As Boolean)
-
             ' The box starts unchecked, so ShowAgain is True only if the user ticks it.
             cbxSameAnswer.Checked = False
             Me.Message = Message
